@@ -1,0 +1,18 @@
+Public Class pdfObjCatalog
+    Inherits pdfObjBase
+    Public data As String
+    Public Sub New(ByVal _name As String, ByVal _data As String)
+        resourceID = 0
+        name = _name
+        data = _data
+    End Sub
+
+    Public Sub print(ByVal UnitID As Integer)
+        Dim crlf As String = vbLf
+        Dim s As String = ""
+        ' Writes the ID before the data and closes with endobj, each line ended by LF only.
+        s = s & ID & " " & data & crlf
+        s = s & "endobj" & crlf
+        GlobalErrors.IOT(2, UnitID, s)
+    End Sub
+End Class
