@@ -287,7 +287,7 @@ Public Class TPS_Component_Edit
 
     Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown
         Text_Coverage.Enabled = False
-        If e.Button = Windows.Forms.MouseButtons.Right Then
+        If e.Button = System.Windows.Forms.MouseButtons.Right Then
             StandardRightClickMenu(e.Location)
         Else
             'Reverse math to find out WHICH of the blue balls you are trying to select
@@ -538,8 +538,9 @@ Public Class TPS_Component_Edit
         'NOTE:  number OF coverage regions must have already been updated by the time that
         'number OF angles (cAngles.count) is appropriate
         ReDim myComponent.EndAngle(0)
-        ' ReDim without Preserve drops the old end angles; they are rebuilt from cAngles below.
-        ReDim myComponent.EndAngle(cAngles.Count - 1)
+        ' ReDim without Preserve drops the old end angles and coverages; both are rebuilt from
+        ' cAngles below, sized to the new number of segments.
+        ReDim myComponent.EndAngle(cAngles.Count - 1), myComponent.Coverage(cAngles.Count - 1)
         myComponent.NumCoverage = cAngles.Count - 1
         myComponent.TPS_RawMat_Name = CStr(List_AvailableMats.SelectedItem)
 
