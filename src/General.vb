@@ -12,6 +12,8 @@ Module General
     Public Version As String
     Public Copyright As String
     Public Release As String
+    ' Heads messages shown before Init has set Release and Version.
+    Public FirstLine As String = "BELVANEX_Net" & vbLf & vbLf
     Public ReleaseUnderscores As String
     Public Build As String
     Public SessionID As String
@@ -383,6 +385,34 @@ Module General
     End Function
 
 
+    Sub EditCurrentInputs()
+        ' Shows the four editing windows on CurrentInputs, starting from RunDatabase(CurrentDBID).
+        ' Each window sets CurrentForm to the next one to show (Back, Next) or to 0 to stop
+        ' (Cancel, Run Now, Save and Close, the X). Nothing is stored unless a save or run was asked.
+        If CurrentDBID > 0 Then CopyUserInput(CurrentInputs, RunDatabase(CurrentDBID))
+        RunRequested = False
+        SaveRequested = False
+
+        CurrentForm = 1
+        Do While CurrentForm > 0
+            Select Case CurrentForm
+                Case 1
+                    ViewForm = EditAnalysisConditions
+                Case 2
+                    ViewForm = TankPropertiesForm
+                Case 3
+                    ViewForm = SelectTPS
+                Case 4
+                    ViewForm = ProductPropertiesForm
+            End Select
+            ViewForm.ShowDialog()
+        Loop
+
+        If SaveRequested Or RunRequested Then EditingSequenceFinished()
+        If RunRequested Then Main.RunAndDisplayResults()
+    End Sub
+
+
     Sub EditingSequenceFinished()
         ' CurrentDBID 0 means the edited inputs are not tied to a stored run, so nothing is
         ' written back. Otherwise the edits are copied into that run's own object.
@@ -630,6 +660,14 @@ Module General
             End If
         End If
 
+    End Sub
+
+    Sub InsertNewEntry()
+        'this routine adds an element, set to the default inputs, at the end of the x-database
+        NumDatabase = NumDatabase + 1
+        ReDim Preserve RunDatabase(NumDatabase)
+        RunDatabase(NumDatabase) = New UserInput
+        CopyUserInput(RunDatabase(NumDatabase), DefaultInputs)
     End Sub
 
     Sub DeleteDatabaseEntry(ByVal entry As Integer)
@@ -978,6 +1016,82 @@ NoVersionRead:
             IsAscii = True
         End If
     End Function
+
+    ''' <summary>
+    ''' Analysis N of the 1-based RunDatabase is shown in grid row N-1, with the columns of
+    ''' RegressionMain's list. One empty row follows the last analysis, so RowCount is
+    ''' NumDatabase + 1 and the Main grid handlers take a row past NumDatabase as no analysis.
+    ''' </summary>
+    Sub DisplayRunDatabase(ByVal Grid As DataGridView)
+        Dim iCol As Integer
+        Dim iRow As Integer
+        Grid.Rows.Clear()
+        Grid.ColumnCount = 8
+        Grid.ColumnHeadersVisible = True
+        Dim columnHeaderStyle As New DataGridViewCellStyle()     ' Set the style of the column headers.
+        columnHeaderStyle.BackColor = Color.Beige
+        columnHeaderStyle.Font = New Font("Verdana", 8, FontStyle.Bold)
+        Grid.ColumnHeadersDefaultCellStyle = columnHeaderStyle
+        Grid.Columns(0).Name = "Job ID"
+        Grid.Columns(1).Name = "User"
+        Grid.Columns(2).Name = "Date"
+        Grid.Columns(3).Name = "Customer"
+        Grid.Columns(4).Name = "Lading"
+        Grid.Columns(5).Name = "Setup for Insulation/TPS"
+        Grid.Columns(6).Name = "PRV"
+        Grid.Columns(7).Name = "Notes"
+
+        For iRow = 1 To NumDatabase + 1
+            Grid.Rows.Add()
+        Next
+
+        For iRow = 1 To NumDatabase
+            Call DisplayUserInput(Grid, iRow, RunDatabase(iRow), 1)
+        Next
+
+        For iCol = 0 To Grid.ColumnCount - 1
+            Grid.AutoResizeColumn(iCol)
+        Next
+        Grid.ClearSelection()
+        ' With no analysis no cell is current, so the handlers read CurrentDBID 0 and reject it.
+        ' A CurrentDBID out of range leaves the first analysis current.
+        If NumDatabase = 0 Then
+            Grid.CurrentCell = Nothing
+        ElseIf CurrentDBID > 0 And CurrentDBID <= NumDatabase Then
+            Grid.CurrentCell = Grid.Item(0, CurrentDBID - 1)
+            Grid.Rows(CurrentDBID - 1).Selected = True
+        Else
+            Grid.CurrentCell = Grid.Item(0, 0)
+            Grid.Rows(0).Selected = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Mode 1 writes Rec into grid row Row - 1 (Row is 1-based), column 0 holding its Name.
+    ''' </summary>
+    Sub DisplayUserInput(ByVal Grid As DataGridView, ByVal Row As Integer, ByVal Rec As UserInput, ByVal Mode As Integer)
+        If Mode <> 1 Then Exit Sub
+
+        With Rec
+            Grid.Item(0, Row - 1).Value = .Name
+            Grid.Item(1, Row - 1).Value = .User
+            Grid.Item(2, Row - 1).Value = .DateString
+            Grid.Item(3, Row - 1).Value = .CustomerName
+            Grid.Item(4, Row - 1).Value = .LadingName
+            If .UseTPS Then
+                Grid.Item(5, Row - 1).Value = .TPSName
+            Else
+                Grid.Item(5, Row - 1).Value = .InsulationName
+            End If
+            ' Run.vb writes the database PRV only for a UsePRVDB of 1.
+            If .UsePRVDB = 1 Then
+                Grid.Item(6, Row - 1).Value = .PRVModelName
+            Else
+                Grid.Item(6, Row - 1).Value = "Basic Model"
+            End If
+            Grid.Item(7, Row - 1).Value = .notes
+        End With
+    End Sub
 
     Sub DeleteGridRow(ByVal Grid As DataGridView)
         Dim I As Integer, J As Integer

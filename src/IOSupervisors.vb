@@ -836,9 +836,9 @@ ErrHandWrite:
 
             Exit Sub
 ErrorTrap:
-            MsgBox("I/O error with Species.db in directory " & CurDir)
-            NumSpecies = 0
-            ReDim Species(0)
+            MsgBox("I/O error with Insulations.db in directory " & CurDir)
+            NumInsulation = 0
+            ReDim Insulation(0)
             Exit Sub
 
     End Sub
@@ -1087,11 +1087,11 @@ ErrorTrap:
       End If
    End Sub
 
-   Sub IO_SpeciesDataFile_CommandDriven(ByVal ioval As Integer, ByVal UnitID As Integer)
+   Function IO_SpeciesDataFile_CommandDriven(ByVal ioval As Integer, ByVal UnitID As Integer) As Boolean
       Dim K As Integer
       Dim line As String
-      ' The error trap applies in both directions. Any runtime error, whether reading or writing,
-      ' empties the in-memory species list to a count of zero.
+      ' Returns True on success. The error trap applies in both directions. Any runtime error,
+      ' whether reading or writing, empties the in-memory species list to a count of zero.
       On Error GoTo ErrorTrap
       If ioval = 1 Then
          NumSpecies = 0
@@ -1102,7 +1102,7 @@ ErrorTrap:
                GlobalErrors.AddError( _
                   "IO_SpeciesDataFile_CommandDriven", _
                   "Unexpected end-of-file reached when searching for next command.")
-               Exit Sub
+               Exit Function
             End If
             line = LineInput(UnitID)
             If line = "$NextSpecies" Then
@@ -1118,11 +1118,11 @@ ErrorTrap:
                GlobalErrors.AddError( _
                   "IO_SpeciesDataFile_CommandDriven", _
                   "Error reading Species Resource number " & NumSpecies)
-               Exit Sub
+               Exit Function
             End If
 
             If line = "$EndSpecies" Then
-               Exit Sub
+               Return True
             End If
 
          Loop
@@ -1176,13 +1176,13 @@ ErrorTrap:
       Else
       End If
 
-      Exit Sub
+      Return True
 ErrorTrap:
       MsgBox("I/O error with Species.db in directory " & CurDir)
       NumSpecies = 0
       ReDim Species(0)
-      Exit Sub
-   End Sub
+      Exit Function
+   End Function
 
    ''' <summary>
    ''' Three fields in fixed order. Because the same IOT calls read or write, this order is the

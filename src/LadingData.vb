@@ -86,7 +86,7 @@ Public Class LadingData
         Report.AddStringTrio(LadingMetaData,
                              "Description", "Value for this Run", "Units/Specifics")
         Report.AddStringTrio(LadingMetaData,
-                             "Lading Name", Name)
+                             "Lading Name", Name, "")
         If IsMultiSpecies = 1 Then
             Report.AddStringTrio(LadingMetaData,
                                 "Lading Make-Up", nSpecies & " species", "n-Species Model")

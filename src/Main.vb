@@ -1,4 +1,4 @@
-Imports System.Drawing.Printing
+﻿Imports System.Drawing.Printing
 Imports System.ComponentModel
 Public Class Main
     Public StringToPrint As String
@@ -822,6 +822,11 @@ Start:
     Private Sub Button2_VisibleChanged(sender As Object, e As EventArgs) Handles Button2.VisibleChanged
         Button1.Enabled = Not Button2.Visible
         ConfidenceButton.Enabled = Not Button2.Visible
+        ReviewInputsButton.Enabled = Not Button2.Visible
+    End Sub
+
+    Private Sub ReviewInputsButton_Click(sender As Object, e As EventArgs) Handles ReviewInputsButton.Click
+        ReviewInputsWindow.ShowDialog()
     End Sub
 
     Private Sub UserInformationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UserInformationToolStripMenuItem.Click
@@ -862,7 +867,29 @@ Start:
     End Sub
 
     Private Sub CalibrateValveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CalibrateValveToolStripMenuItem.Click
+        ' The calibration window starts from the first regression case.
+        If NumRegression = 0 Then
+            MsgBox("Your input file does not contain any regression tests.")
+            Exit Sub
+        End If
         CalibrateValve.ShowDialog()
+    End Sub
+
+    Private Sub SpecifyAsUnitTestToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SpecifyAsUnitTestToolStripMenuItem.Click
+        CurrentDBID = Grid1.CurrentCellAddress.Y + 1
+
+        If CurrentDBID <= 0 Or CurrentDBID > NumDatabase Then
+            MsgBox("Select an analysis first.")
+            Exit Sub
+        End If
+        If Not My.Computer.FileSystem.DirectoryExists(UserDir & "\UnitTests") Then
+            MsgBox("There is no UnitTests folder in " & UserDir & ".")
+            Exit Sub
+        End If
+
+        SpecifyAsUnitTest.ShowDialog()
+        ' The chosen test renames the analysis.
+        Call DisplayRunDatabase(Grid1)
     End Sub
 
     Private Sub StrengthModelsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StrengthModelsToolStripMenuItem.Click
@@ -1266,7 +1293,7 @@ Start:
     End Sub
 
     Private Sub CleanRunDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CleanRunDirectoryToolStripMenuItem.Click
-        ' Only *.plt and RunAll_* files in the working directory are removed.
+        ' Only *.plt, RunAll_* and AllAnalysesRun.txt files in the working directory are removed.
         If MsgBox("Remove *.plt, RunAll_*.dat, and AllAnalysesRun.txt?", vbYesNo, "Check") = vbNo Then Exit Sub
 
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(".", FileIO.SearchOption.SearchTopLevelOnly, "*.plt")
@@ -1275,6 +1302,7 @@ Start:
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(".", FileIO.SearchOption.SearchTopLevelOnly, "RunAll_*")
             Kill(foundFile)
         Next
+        CleanFile("AllAnalysesRun.txt")
     End Sub
 
     Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
@@ -1289,8 +1317,7 @@ Start:
     End Sub
 
     Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click
-        CurrentUnifiedDBFile = "BELVANEX_Default.udb"
-        OpenFileDialog1.FileName = CurrentUnifiedDBFile
+        OpenFileDialog1.FileName = "BELVANEX_Default.udb"
         OpenFileDialog1.Filter = "BELVANEX Unified Database File|*.udb"
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub

@@ -75,12 +75,16 @@ Public Class ManagePropertyData
 
     Private Sub EditLading(LadingToEdit As LadingData)
 
-        ' Multi-species ladings never open the editor; the list is still rebuilt.
+        ' Multi-species ladings open the multi-species editor.
         If Not (LadingToEdit.IsMultiSpecies > 0) Then
             Dim entrywindow As New ProductProperties_AddNew
             entrywindow.ReceiveLading(LadingToEdit)
 
             entrywindow.ShowDialog()
+        Else
+            Dim multiwindow As New ProductProperties_MultiSpecies
+            multiwindow.ReceiveLading(LadingToEdit)
+            multiwindow.ShowDialog()
         End If
 
         SetUpGrid()
@@ -199,8 +203,8 @@ _Exit_SetUpGrid:
             Dim entrywindow As New DensityEntry
             entrywindow.ReceiveLading(Lading(NumLading))
             entrywindow.ShowDialog()
-            ' A name of "ABORT" after the dialog returns without rebuilding the list.
-            If Lading(NumLading).Name = "ABORT" Then Exit Sub
+            ' A name of "ABORT" (the dialog was cancelled) drops the pasted lading again.
+            If Lading(NumLading).Name = "ABORT" Then Call DeleteLadingEntry(NumLading)
 
         End If
 

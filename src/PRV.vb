@@ -39,8 +39,8 @@ Public Class PRV
     End Sub
 
     ''' <summary>
-    ''' Path data is copied only when the source uses generalized paths. Otherwise nPath and Paths
-    ''' keep this object's previous values.
+    ''' Path data is copied whether or not the source uses generalized paths, so paths kept while
+    ''' the model is switched off survive Edit, Copy/Paste and Delete.
     ''' </summary>
     Public Sub Copy(ByRef Source As PRV)
 
@@ -65,7 +65,6 @@ Public Class PRV
             Me.useGenPRV = .useGenPRV
 
 
-            If (.useGenPRV > 0) Then
                 Dim p As Integer
                 Me.nPath = .nPath
                 ' ReDim Preserve keeps any Path objects already here and overwrites them through
@@ -77,7 +76,6 @@ Public Class PRV
                     End If
                     Me.Paths(p).Copy(.Paths(p))
                 Next p
-            End If
             Me.Changed = .Changed
         End With
 

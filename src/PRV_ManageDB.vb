@@ -109,12 +109,14 @@ Public Class PRV_ManageDB
 
     Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles EditButton.Click
         'Opens the editor for the highlighted PRV
+        If curPRV = 0 OrElse curPRV > NumPRVs Then MsgBox("Click on a PRV first.") : Exit Sub
         PRV_Edit.ShowDialog()
         ' Refreshes the list because the editor can change the model's name.
         UpdateList()
     End Sub
     Private Sub CopyButton_Click(sender As Object, e As EventArgs) Handles CopyButton.Click
         'Copies a PRD variable into a buffer so it can be pasted later.
+        If curPRV = 0 OrElse curPRV > NumPRVs Then MsgBox("Click on a PRV first.") : Exit Sub
         MyPRV.Copy(PRVs(curPRV))
     End Sub
 

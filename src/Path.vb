@@ -29,15 +29,13 @@ Public Class Path
             flabel = Name + " "
             Dim pStart = Segments(j).pA
             Dim pEnd = Segments(j).pB
-            ' The plot step is one fifth of the segment's pressure span. For example, pA=0 and
-            ' pB=10 give a step of 2 and points at 0, 2, 4, 6, 8 and 10, with floating rounding
-            ' possibly dropping the last one. When pB is less than pA the step is negative and
-            ' still walks from A to B.
-            Dim pinc = (Segments(j).pB - Segments(j).pA) / 5
-            For pp As Single = pStart To pEnd Step pinc
-                pdfPath.AddPoint(pp, Segments(j).f_of_p(pp))
+            ' Six evenly spaced points walk from A to B. For example, pA=0 and pB=10 give points
+            ' at 0, 2, 4, 6, 8 and 10. A vertical segment (pA = pB) gives six points at one
+            ' pressure from fA to fB.
+            For k = 0 To 5
+                pdfPath.AddPoint(pStart + k * (pEnd - pStart) / 5, Segments(j).fA + k * (Segments(j).fB - Segments(j).fA) / 5)
                 pdfPath.myLabel = flabel
-            Next pp
+            Next k
             If departurePath <> "" Or departureSegment > 0 Then flabel += "Template "
         Next j
     End Sub

@@ -256,7 +256,7 @@ Public Class ProductProperties_AddNew
     Public Sub CheckBoxClickHandler(sender As Object, e As EventArgs)
         Dim Index As Integer
 
-        ' Tag indexes Check1, Text2 and Text4 directly, so it must be 1 to 9.
+        ' Tag indexes Check1, Text2 and Text8 directly, so it must be 1 to 9.
         Index = CType(sender, CheckBox).Tag
 
         ' A row that is not a constant shows its low concentration table as text.
@@ -265,7 +265,7 @@ Public Class ProductProperties_AddNew
         End If
 
         If (Option2.Checked) Then
-            Text4(Index).Text = MyLading.GetHiCProperty(Index).MyText()
+            Text8(Index).Text = MyLading.GetHiCProperty(Index).MyText()
         End If
 
         EditButtonVisibility(Index)

@@ -330,7 +330,7 @@ Public Class Reporter
         If TankSurvivalResult.Contains("burst") Then
             Dim BTemp As String = LadingTemperature.Points(LadingTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
             Dim ITemp As String = MaxTankWallTemperature.Points(MaxTankWallTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
-            Dim IPressure As String = BurstPressure.Points(BurstPressure.Points.Count - 1).coord(1) & " psi (at burst)"
+            Dim IPressure As String = PressureInsideTank.Points(PressureInsideTank.Points.Count - 1).coord(1) & " psi (at burst)"
             AddStringPair(AdminData, "Lading Temp.", BTemp)
             AddStringPair(AdminData, "Max. Wall Temp.", ITemp)
             AddStringPair(AdminData, "Internal Pressure", IPressure)

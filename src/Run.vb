@@ -196,7 +196,7 @@ CurDir())
                             & vbLf & "In the Ladings database, use the Copy-Paste" _
                             & vbLf & "buttons To create a New lading from the Default " _
                             & vbLf & "lading And run the simulation With the New lading.", MsgBoxStyle.OkOnly, "Error")
-                    Exit Sub
+                    GoTo ClosefdFile
                 End If
                 Dim InsClass As InsulationClass
                 InsClass = InsulationWithName(.InsulationName)

@@ -9,7 +9,7 @@ Public Class SpecifyAsUnitTest
             Exit Sub
         End If
 
-        For i = 1 To (LB.Items.Count() - 1)
+        For i = 1 To LB.Items.Count()
             If LB.Items.Item(i - 1) = RunDatabase(CurrentDBID).UnitTest Then
                 LB.SetSelected(i - 1, True)
             End If

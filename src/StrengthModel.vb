@@ -120,9 +120,8 @@ Public Class StrengthModel
     End Sub
     ''' <summary>
     ''' Writes the tagged format that StrengthModel_input reads back, closed by $End_StrengthModel.
-    ''' A table is written only when its flag enables it, so a disabled table's data is not saved.
-    ''' After reload that table keeps whatever it held before reading, which is the constructor's
-    ''' defaults for a new model.
+    ''' All three tables are written whatever the flags, so a disabled table's data survives the
+    ''' .udb and the manager's Cancel backup.
     ''' </summary>
     Sub StrengthModel_output(ByVal unit As Integer)
         ' Any error skips the rest, including the end tag, and shows only a message box.
@@ -134,19 +133,11 @@ Public Class StrengthModel
         GlobalErrors.IOT(2, unit, "$StrengthModel_Name") : GlobalErrors.IOT(2, unit, Name)
         GlobalErrors.IOT(2, unit, "$UseLarsonMiller") : GlobalErrors.IOT(2, unit, UseLarsonMiller)
         GlobalErrors.IOT(2, unit, " ")
-        If UseLarsonMiller = 1 Then
-            GlobalErrors.IOT(2, unit, "$LMP_vs_Stress") : LMP_vs_Stress.Prop_IOT(2, unit)
-        End If
+        GlobalErrors.IOT(2, unit, "$LMP_vs_Stress") : LMP_vs_Stress.Prop_IOT(2, unit)
         GlobalErrors.IOT(2, unit, "$UseCreepStrain") : GlobalErrors.IOT(2, unit, UseCreepStrain)
-        ' Eps_vs_Temp is saved only when both flags are 1, matching the report and the
-        ' computational module input.
-        If UseLarsonMiller = 1 And UseCreepStrain = 1 Then
-            GlobalErrors.IOT(2, unit, "$Eps_vs_Temp") : Eps_vs_Temp.Prop_IOT(2, unit)
-        End If
+        GlobalErrors.IOT(2, unit, "$Eps_vs_Temp") : Eps_vs_Temp.Prop_IOT(2, unit)
         GlobalErrors.IOT(2, unit, "$UseUTS") : GlobalErrors.IOT(2, unit, UseUTS)
-        If UseUTS = 1 Then
-            GlobalErrors.IOT(2, unit, "$UTS_vs_Temp") : UTS_vs_Temp.Prop_IOT(2, unit)
-        End If
+        GlobalErrors.IOT(2, unit, "$UTS_vs_Temp") : UTS_vs_Temp.Prop_IOT(2, unit)
         GlobalErrors.IOT(2, unit, " ")
         GlobalErrors.IOT(2, unit, "$End_StrengthModel")
         GlobalErrors.IOT(2, unit, " ")

@@ -87,7 +87,7 @@ Finish:
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         Dim I As Integer
 
-        If General.CurStrength = 0 Then
+        If General.CurStrength = 0 OrElse General.CurStrength > General.NumStrength Then
             MsgBox("Click on a strength model first.")
             Exit Sub
         End If
@@ -108,12 +108,14 @@ Finish:
 
     Private Sub EditButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditButton.Click
 
+        If General.CurStrength = 0 OrElse General.CurStrength > General.NumStrength Then MsgBox("Click on a strength model first.") : Exit Sub
         StrengthModel_Edit.ShowDialog()
         UpdateList()
 
     End Sub
 
     Private Sub CopyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyButton.Click
+        If General.CurStrength = 0 OrElse General.CurStrength > General.NumStrength Then MsgBox("Click on a strength model first.") : Exit Sub
         MyStrength.Copy(General.Strength(General.CurStrength))
 
     End Sub
@@ -140,6 +142,7 @@ Finish:
     Private Sub List1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List1.DoubleClick
 
         General.CurStrength = CInt(List1.SelectedIndex) + 1
+        If General.CurStrength = 0 Then Exit Sub
 
         StrengthModel_Edit.ShowDialog()
         UpdateList()

@@ -64,8 +64,11 @@ Public Class TPSClass
 
             Call Components.Clear()
 
+            ' Each layer is copied into a new object, so editing a layer of the copy leaves Source's
+            ' layer as it was.
             For j = 0 To .Components.Count - 1
-                Call Components.Add(.Components(j))
+                Call Components.Add(New TPS_ComponentClass)
+                Components(j).Copy(.Components(j))
             Next j
 
             LIBRARY_or_LIST = .LIBRARY_or_LIST
@@ -92,7 +95,7 @@ Public Class TPSClass
             Report.AddStringTrio(myMetaData, "Description", "Value Input", "Units/Specifics")
             Report.AddStringTrio(myMetaData, "Comprised of material", Components(j).TPS_RawMat_Name, "")
             Report.AddStringTrio(myMetaData, "Thickness", Components(j).Width, "inches")
-            Report.AddStringTrio(myMetaData, "Inner/Outer Emissivity", Components(j).eps_L & "/" & Components(j).eps_L, "")
+            Report.AddStringTrio(myMetaData, "Inner/Outer Emissivity", Components(j).eps_L & "/" & Components(j).eps_R, "")
             Report.AddStringTrio(myMetaData, "See next page for thermal conductivites for this material.", "", "")
         Next j
 

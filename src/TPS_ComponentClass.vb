@@ -34,6 +34,7 @@ Public Class TPS_ComponentClass
             Name = .Name
             eps_L = .eps_L : eps_R = .eps_R
             Width = .Width
+            NumCoverage = .NumCoverage : EndAngle = .EndAngle.Clone() : Coverage = .Coverage.Clone()
             Changed = .Changed
         End With
     End Sub

@@ -78,7 +78,7 @@ Public Class TPS_RawMat_Edit
 
             For j = 1 To General.NumTPS
 
-                numT = General.TPS(j).num
+                numT = General.TPS(j).Components.Count
 
                 For i = 1 To numT
 
@@ -120,7 +120,7 @@ Public Class TPS_RawMat_Edit
 
             For j = 1 To General.NumTPS
 
-                numT = General.TPS(j).num
+                numT = General.TPS(j).Components.Count
 
                 For i = 1 To numT
 
@@ -171,7 +171,7 @@ Public Class TPS_RawMat_Edit
 
             ' As elsewhere in this form, mode 2 reads the activation temperature; Dummy only fills
             ' the value argument.
-            CB_TSwitch = .ACCESS_TSwitch(2, Dummy, .num)
+            CB_TSwitch = .ACCESS_TSwitch(2, Dummy, Cur_TS)
 
         End With
 

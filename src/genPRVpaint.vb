@@ -832,7 +832,7 @@ Public Class genPRVpaint
                 If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                     pterm = CSng(frm.terminalPressure.Text)
                 End If
-                fterm = 0.0
+                fterm = Paths(a).Segments(b).f_of_p(pterm)
 
                 'Store the terminal pressure point in the template:
                 Paths(curPath).Segments(1).pB = pterm
@@ -1026,16 +1026,16 @@ Public Class genPRVpaint
 
         If mytag = 5 Then
             Paths(curPath).Segments(curSeg).direction = 1
-            UpdateReverseDisplay(curPath)
+            PutPathInTable(curPath) 'also sets the direction radios from the segments
         End If   'Code to change mode to increasing pressure only here.
         If mytag = 6 Then
             Paths(curPath).Segments(curSeg).direction = -1
-            UpdateReverseDisplay(curPath)
+            PutPathInTable(curPath) 'also sets the direction radios from the segments
         End If   'Code to change mode to decreasing pressure only here.
         If mytag = 7 Then
             Paths(curPath).Segments(curSeg).direction = 0
             Paths(curPath).Segments(curSeg).reversePath = ""
-            UpdateReverseDisplay(curPath)
+            PutPathInTable(curPath) 'also sets the direction radios from the segments
         End If   'Code to change mode to bidirectional only here.
         If mytag = 8 Or mytag = 9 Then
             Dim locktype = "not set"
@@ -1053,8 +1053,9 @@ Public Class genPRVpaint
         If SelectionMode = 1 Then
             curPath = ListOfPaths.SelectedIndex + 1
             If curPath = 0 Then Exit Sub
-            ' curSeg is set only for single-segment paths. Otherwise it keeps its previous value.
-            If Paths(curPath).nSeg = 1 Then curSeg = 1
+            ' A single-segment path selects its segment. Otherwise no segment is selected until
+            ' one is chosen, so a segment of the previous path is never acted on.
+            If Paths(curPath).nSeg = 1 Then curSeg = 1 Else curSeg = 0
             ShowSelectedPath(ListOfPaths.SelectedIndex + 1)
         End If
     End Sub
@@ -1110,6 +1111,7 @@ Public Class genPRVpaint
 
         Dim pid As Integer = ListOfPaths.SelectedIndex + 1
         Dim i As Integer
+        If pid = 0 Then Exit Sub 'no path selected (e.g. after a delete)
 
         With Paths(pid)
             For i = 1 To .nSeg
@@ -1186,7 +1188,7 @@ Public Class genPRVpaint
             'Code only deletes row not columns.  Message to delete path if user deletes the segement
             'dropdown options.
 
-            If Grid1.RowCount = 2 Then
+            If Grid1.RowCount <= 3 Then 'two points and the new row
                 MsgBox("Instead of deleting this segment, delete the path.")
                 Exit Sub
             End If
@@ -1257,7 +1259,7 @@ Public Class genPRVpaint
         Dim tt As String
 
         'Based on what is the current array Path(), update the table to reflect those data:
-        Grid1.RowCount = Paths(PathID).nSeg + 1
+        Grid1.RowCount = Paths(PathID).nSeg + 2 'nSeg + 1 points, then the grid's new row
         With Paths(PathID)
             For i = 1 To .nSeg
                 Grid1.Item(0, i - 1).Value = .Segments(i).pA
@@ -1326,7 +1328,7 @@ Public Class genPRVpaint
                 Exit Sub
             End If
             Dim pterm As Single
-            pterm = Paths(terminalPathID).Segments(Paths(PathID).preferredTerminalSegment).pB
+            pterm = Paths(PathID).Segments(Paths(PathID).nSeg).pB 'the template's terminal point
             labelTerm03.Text = "at " & pterm & " psig"
             labelIntersect02.Text = Paths(PathID).intersectedPath
 
@@ -1401,8 +1403,10 @@ Public Class genPRVpaint
                 Tablesegment_Fraction = CStr(Grid1.Item(1, i - 1).Value)
                 If Not Tablesegment_Pressure = "" And Not Tablesegment_Fraction = "" Then
                     ' Each segment is rebuilt as a new object. Only the four coordinates come from
-                    ' the table; other per-segment fields are not carried over from OldPath.
+                    ' the table; the other per-segment fields (direction, reverse segment, Show)
+                    ' are carried over from OldPath's segment at the same index.
                     .Segments(i) = New Segment
+                    If i <= OldPath.nSeg Then .Segments(i).Copy(OldPath.Segments(i))
                     .Segments(i).pA = CSng(Grid1.Item(0, i - 1).Value)
                     .Segments(i).fA = CSng(Grid1.Item(1, i - 1).Value)
                     .Segments(i).pB = CSng(Grid1.Item(0, i).Value)  'Read next data from next row

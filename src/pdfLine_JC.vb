@@ -72,7 +72,7 @@ End Sub
 ''' <summary>
 ''' The color and label passed here replace whatever the line already carried.
 ''' </summary>
-Public Sub AddLine(ByVal _Line As pdfLine, ByVal _Label As String, ByVal _color As String)
+Public Sub AddLine(ByVal _Line As pdfLine, Optional ByVal _Label As String = "", Optional ByVal _color As String = "")
     Line.Add(_Line)
     Line(Line.Count - 1).myColor = _color
     Line(Line.Count - 1).myLabel = _Label
