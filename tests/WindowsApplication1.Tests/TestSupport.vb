@@ -18,6 +18,17 @@ Public Module TestSupport
         CopyUserInput(CurrentInputs, DefaultInputs)
     End Sub
 
+    ''' <summary>The Main window the module code refers to (the My.Forms default instance).</summary>
+    Public Function MainWindow() As Main
+        Return WindowsApplication1.My.MyProject.Forms.Main
+    End Function
+
+    ''' <summary>Calls a form's event handler (e.g. a button's Click handler) the way the event does.</summary>
+    Public Sub Raise(target As Object, handler As String, Optional e As EventArgs = Nothing)
+        Dim m = target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, New Object() {target, If(e, EventArgs.Empty)}))
+    End Sub
+
     ''' <summary>Reads the shipped default database, as File > Open does.</summary>
     Public Sub OpenShippedDatabase()
         StartBehindLicenceCheck()
