@@ -1,4 +1,4 @@
-﻿Imports System.Drawing.Printing
+Imports System.Drawing.Printing
 Imports System.ComponentModel
 Public Class Main
     Public StringToPrint As String
