@@ -249,7 +249,8 @@ Public Class BELVANEX_Advisor
 
         With TopicToDisplay
             ' currentSlide must be a valid index into PNGfiles.
-            PictureBox1.Load(.PNGfiles(currentSlide))
+            ' Image.FromFile under Mono takes no backslash paths.
+            PictureBox1.Load(.PNGfiles(currentSlide).Replace("\"c, System.IO.Path.DirectorySeparatorChar))
             ' Example: with 3 slides, slide 2 disables Next and slide 0 disables Previous.
             NextSlide.Enabled = (currentSlide < .PNGfiles.Count - 1)
             PreviousSlide.Enabled = (currentSlide > 0)

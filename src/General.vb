@@ -828,8 +828,8 @@ Module General
 
         FS = CreateObject("Scripting.FileSystemObject")
 
-        ' A missing file returns False without a message. Lines are joined with a carriage return
-        ' only.
+        ' A missing file returns False without a message. Lines are joined with a line feed, which
+        ' every RichTextBox takes as a line break (Mono's drops a lone carriage return).
         If Dir(FileName) = "" Then
             Exit Function
         End If
@@ -841,7 +841,7 @@ Module General
 
         Do Until TS.AtEndOfStream = True
             DispStr = DispStr & TS.ReadLine
-            DispStr = DispStr + Chr(13)
+            DispStr = DispStr + vbLf
 
         Loop
         GoTo end_display

@@ -475,6 +475,7 @@ Start:
         If Grid1.RowCount <= 1 Then Exit Sub
 
         CurrentDBID = Grid1.CurrentCellAddress.Y + 1
+        If CurrentDBID > NumDatabase Then Exit Sub
 
         Button2.Text = "Click here to run " & Grid1.Item(0, CurrentDBID - 1).Value & " and view it to the right."
         Button2.Visible = True
@@ -527,6 +528,7 @@ Start:
     Private Sub Command9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command9.Click
         'This deletes the selected Run database entry
         CurrentDBID = Grid1.CurrentCellAddress.Y + 1
+        If CurrentDBID < 1 Or CurrentDBID > NumDatabase Then Exit Sub
 
         Call DeleteDatabaseEntry(CurrentDBID)
 
@@ -547,6 +549,7 @@ Start:
 
         'This copies the current entry to the current inputs
         CurrentDBID = Grid1.CurrentCellAddress.Y + 1
+        If CurrentDBID < 1 Or CurrentDBID > NumDatabase Then Exit Sub
 
         CopyUserInput(CurrentInputs, RunDatabase(CurrentDBID))
         ' The copy is renamed and its admin flag cleared, so a pasted entry never carries the
@@ -560,6 +563,7 @@ Start:
     Private Sub Command14_Click(sender As Object, e As EventArgs) Handles Command14.Click
 
         CurrentDBID = Grid1.CurrentCellAddress.Y + 1
+        If CurrentDBID < 1 Or CurrentDBID > NumDatabase Then Exit Sub
 
         'Open the form for modifying the currentinputs
 
@@ -585,7 +589,7 @@ Start:
 
         CurrentDBID = Grid1.CurrentCellAddress.Y + 1
 
-        If CurrentDBID <= 0 Then
+        If CurrentDBID <= 0 Or CurrentDBID > NumDatabase Then
             MsgBox("Select an analysis first.")
             Exit Sub
         End If
@@ -616,7 +620,7 @@ Start:
         Dim FileOK As Boolean, msg As String, NewLading As LadingData
 
         ' A CurrentDBID of 0 means no row is selected, because CurrentCellAddress.Y was -1.
-        If CurrentDBID <= 0 Then
+        If CurrentDBID <= 0 Or CurrentDBID > NumDatabase Then
             MsgBox("Select an analysis first.")
             Exit Sub
         End If
@@ -997,6 +1001,13 @@ Start:
         Else
             Exit Sub
         End If
+        ExportAnalysis(FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Writes RunDatabase(CurrentDBID) and the resources it names to FileName.
+    ''' </summary>
+    Friend Sub ExportAnalysis(ByVal FileName As String)
         Dim unit As Integer
         unit = GlobalErrors.Open_File_GetUnitID(FileName, 2, "Main Window", "Unable to open " & FileName & " in " & CurDir() & " for writing", "Ensure you have access to that directory and that no one else is accessing that file.")
         If unit = 0 Then Exit Sub
@@ -1124,16 +1135,17 @@ Start:
     Private Sub ImportAnalysisToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportAnalysisToolStripMenuItem.Click
         'Reverse of the previous operation.
 
-        Dim inFile As String
-        Dim preFix As String
+        ImportOptions.ShowDialog()
+        ImportAnalysis(ImportOptions._FileName, ImportOptions._PreFix)
+    End Sub
 
+    ''' <summary>
+    ''' Reads an exported analysis file, putting preFix & "_" before every imported name.
+    ''' </summary>
+    Friend Sub ImportAnalysis(ByVal inFile As String, ByVal preFix As String)
         Dim unit As Integer
         Dim line As String
 
-
-        ImportOptions.ShowDialog()
-        inFile = ImportOptions._FileName
-        preFix = ImportOptions._PreFix
         ' An empty file name means nothing was chosen, so nothing is read.
         If inFile = "" Then Exit Sub
 
@@ -1295,7 +1307,10 @@ Start:
     Private Sub CleanRunDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CleanRunDirectoryToolStripMenuItem.Click
         ' Only *.plt, RunAll_* and AllAnalysesRun.txt files in the working directory are removed.
         If MsgBox("Remove *.plt, RunAll_*.dat, and AllAnalysesRun.txt?", vbYesNo, "Check") = vbNo Then Exit Sub
+        CleanRunDirectory()
+    End Sub
 
+    Friend Sub CleanRunDirectory()
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(".", FileIO.SearchOption.SearchTopLevelOnly, "*.plt")
             Kill(foundFile)
         Next

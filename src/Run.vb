@@ -118,11 +118,9 @@ CurDir())
         ' UnitTests whose prepared files replace the generated input.
         If CurrentInputs.UnitTest <> "NULL" Then
             ' Delete any current files if run with unit test set.
-            If My.Computer.FileSystem.FileExists("*.tps") Then My.Computer.FileSystem.DeleteFile("*.tps")
-            If My.Computer.FileSystem.FileExists("*.LMP") Then My.Computer.FileSystem.DeleteFile("*.LMP")
-            If My.Computer.FileSystem.FileExists("*.Eps") Then My.Computer.FileSystem.DeleteFile("*.Eps")
-            If My.Computer.FileSystem.FileExists("*.UTS") Then My.Computer.FileSystem.DeleteFile("*.UTS")
-            If My.Computer.FileSystem.FileExists("*.DRV") Then My.Computer.FileSystem.DeleteFile("*.DRV")
+            For Each stale As String In My.Computer.FileSystem.GetFiles(CurDir(), FileIO.SearchOption.SearchTopLevelOnly, "*.tps", "*.LMP", "*.Eps", "*.UTS", "*.DRV")
+                My.Computer.FileSystem.DeleteFile(stale)
+            Next
             If My.Computer.FileSystem.FileExists("input") Then My.Computer.FileSystem.DeleteFile("input")
             If My.Computer.FileSystem.FileExists("input_lading") Then My.Computer.FileSystem.DeleteFile("input_lading")
 
