@@ -1371,6 +1371,11 @@ Start:
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         Else
+            ' A file that cannot be written (no access, locked by another session) is refused here,
+            ' before the current file and the title change.
+            Dim unit As Integer = GlobalErrors.Open_File_GetUnitID(SaveFileDialog1.FileName, 2, "Main Window", "Cannot write " & SaveFileDialog1.FileName & ".", "Ensure you have access to the folder and that no one else is using the file.  Use the Main Windows' Options-Manage LOCK Files menu item to remove LOCK files.")
+            If unit = 0 Then Exit Sub
+            GlobalErrors.Close_File_WithUnitID(unit)
             ' The old file is unlocked before the name changes. After the switch, its name would
             ' be lost.
             GlobalErrors.Unlock_File_WithName(CurrentUnifiedDBFile)
@@ -1434,6 +1439,11 @@ Start:
         Me.Text = "Main Window " & CurrentUnifiedDBFile
         Call DisplayRunDatabase(Grid1)
         ShowUserWhatToDo()
+        ' ShowUserWhatToDo keeps the texts of an empty grid, so the closed file's run button and
+        ' summaries are cleared here.
+        Button2.Visible = False
+        InputSummaryRichTextBox.Text = ""
+        OutputRichTextBox.Text = ""
         SaveToolStripMenuItem.Enabled = False
         SaveAsToolStripMenuItem.Enabled = True
         CloseToolStripMenuItem.Enabled = False

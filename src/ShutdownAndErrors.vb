@@ -75,6 +75,7 @@ Module ShutdownAndErrors
                 End If
             End If
         End If
+        SafeDelete(tmpfn)
     End Sub
 
     Public Function ReadCompErrorMessages() As Boolean
