@@ -740,7 +740,13 @@ Start:
         If PrintDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
 
         PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
+        PrintCurrentlyShownResults()
+    End Sub
 
+    ''' <summary>
+    ''' The two print jobs of File > Print Currently Shown Results, once the printer is chosen.
+    ''' </summary>
+    Friend Sub PrintCurrentlyShownResults()
         Dim msg1 As String
         msg1 = ""
         msg1 = msg1 & vbLf
@@ -1408,7 +1414,13 @@ Start:
             suggestedPDFName = SaveFileDialog1.FileName
             Dim myPdf As New pdfWriter
             myPdf.writePDF(suggestedPDFName)
-            System.Diagnostics.Process.Start(suggestedPDFName)
+            ' As for the CSV file: with no viewer for .pdf (under Mono, no xdg-open), Process.Start
+            ' throws, and a message is shown instead.
+            Try
+                System.Diagnostics.Process.Start(suggestedPDFName)
+            Catch
+                MsgBox(suggestedPDFName & " successfully written.")
+            End Try
         End If
     End Sub
 

@@ -110,6 +110,7 @@ Public Class ManageInsulations
     End Sub
 
     Private Sub CopyButton_Click(sender As Object, e As EventArgs) Handles CopyButton.Click
+        If List1.SelectedIndex < 0 Then Return
         TmpInsulation.CopyFrom(Insulation(List1.SelectedIndex + 1))
         PasteButton.Enabled = True
 

@@ -117,6 +117,7 @@ _Exit_SetUpGrid:
     Private Sub Edit()
         Dim LAddy As LadingData
 
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         LAddy = GetLadingNamed(ListBox1.SelectedItem)
         ' Default ladings still open the editor after this warning.
         If LAddy.IsADefault = True Then
@@ -173,6 +174,7 @@ _Exit_SetUpGrid:
 
     Private Sub Command7_Click(sender As Object, e As EventArgs) Handles Command7.Click
         ' Allows the user to select a lading and copy it, to create a new entry based on cell entry data.
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         TmpLading.CopyFrom(GetLadingNamed(ListBox1.SelectedItem))
         Me.Command8.Enabled = True
     End Sub

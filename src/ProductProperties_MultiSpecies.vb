@@ -103,11 +103,13 @@ Public Class ProductProperties_MultiSpecies
         CX = Grid.CurrentCellAddress.X
         CY = Grid.CurrentCellAddress.Y
 
-        ' Cells with no value open no editor.
-        If Grid(CX, CY).Value <> "" Then
-            SpeciesForm.ReceiveSpecies(GetSpeciesNamed(Grid(CX, CY).Value))
+        ' Rows with no species name open no editor. The row shows the species' name after the edit.
+        If Grid(0, CY).Value <> "" Then
+            Dim S As SpeciesData = GetSpeciesNamed(Grid(0, CY).Value)
+            If S Is Nothing Then Exit Sub
+            SpeciesForm.ReceiveSpecies(S)
             SpeciesForm.ShowDialog()
-            Species(Grid.CurrentCellAddress.Y + 1).DisplayInGrid(Grid, Grid.CurrentCellAddress.Y + 1)
+            Grid(0, CY).Value = S.Name
         End If
 
     End Sub

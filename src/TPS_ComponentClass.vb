@@ -134,15 +134,15 @@ L0:
         ' at coverage 100.
         ReDim Preserve Coverage(NumCoverage + 1), EndAngle(NumCoverage + 1)
         Coverage(1) = 100 : EndAngle(1) = 180 : EndAngle(0) = 0 : Changed = True
-        ' Ensures at least one raw material exists before a component is created.
-        If NumTPS_RawMat > 0 Then
-            TPS_RawMat_Name = TPS_RawMat(1).Name
-        Else
+        ' Ensures at least one raw material exists before a component is created, and the new
+        ' component uses the first material.
+        If NumTPS_RawMat = 0 Then
             NumTPS_RawMat += 1
             ReDim Preserve TPS_RawMat(1)
             TPS_RawMat(1) = New TPS_RawMatClass
             TPS_RawMat(1).Name = "Default material"
         End If
+        TPS_RawMat_Name = TPS_RawMat(1).Name
         Name = "Unnamed" : eps_L = 0.91 : eps_R = 0.91 : Width = 1
     End Sub
 End Class

@@ -290,7 +290,8 @@ Public Class TPS_Main
                 rawMatName = TPS(Cur_TPS).Components(layerID - 1).TPS_RawMat_Name
             End If
             Dim rawMatID As Integer = GetTPS_RawMatID(rawMatName)
-            Dim tColor As Color = TPS_RawMat(rawMatID).Color
+            ' A layer whose material is no longer in the list (CheckInputs warns of it) is grey.
+            Dim tColor As Color = If(rawMatID > 0, TPS_RawMat(rawMatID).Color, Color.Gray)
             cBrush = New SolidBrush(tColor)
 
             Dim r As Integer = tColor.R
@@ -424,10 +425,6 @@ Public Class TPS_Main
         selectedLayerOLD = layerID
         If layerID <= 0 Then Exit Sub
 
-        Dim rawMatName As String = TPS(Cur_TPS).Components(layerID - 1).TPS_RawMat_Name
-        Dim rawMatID As Integer = GetTPS_RawMatID(rawMatName)
-        Dim tColor As Color = TPS_RawMat(rawMatID).Color
-
         DrawLineCircle(layerID, Color.Blue, 1)
 
     End Sub
@@ -477,11 +474,10 @@ Public Class TPS_Main
 
         If Cur_TPS > 0 Then
             With TPS(Cur_TPS)
-                ' A LIST setup with no layers gets one layer of "Default material" on the first
-                ' left click, as the hint drawn by DrawTPS says.
+                ' A LIST setup with no layers gets one generic layer on the first left click, as
+                ' the hint drawn by DrawTPS says; it uses the first bulk material.
                 If .Components.Count = 0 Then
                     .AddComp("", 0)
-                    .Components(.Components.Count - 1).TPS_RawMat_Name = "Default material"
                 End If
             End With
         End If

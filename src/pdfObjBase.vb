@@ -80,7 +80,7 @@ Public Sub print(ByVal UnitID As Integer)
     OneChunk += CStr(ID) + "  0 obj" + Retn
     OneChunk += " <<" + Retn
     OneChunk += "/Type /Font " + Retn
-    OneChunk += " / Subtype / Type1 " + Retn
+    OneChunk += "/Subtype /Type1 " + Retn
     OneChunk += "/BaseFont /" + name + Retn
     OneChunk += " >>" + Retn
     OneChunk += "endobj" + Retn
