@@ -313,9 +313,9 @@ out_error:
                             GlobalErrors.IOT(2, unit, .departurePath & "_" & .departureSegment)
                             GlobalErrors.IOT(2, unit, .preferredTerminalPath & "_" & .preferredTerminalSegment)
                             ' The terminals are every segment of the intersected path, named
-                            ' Name_1 to Name_nSeg. An empty intersectedPath writes a terminal
-                            ' count of 0.
-                            If (.intersectedPath <> "") Then
+                            ' Name_1 to Name_nSeg. An intersectedPath naming no path (unset,
+                            ' "not specified" or deleted) writes a terminal count of 0.
+                            If (Me.GetPathWithName(.intersectedPath) > 0) Then
                                 i = Me.GetPathWithName(.intersectedPath)
                                 GlobalErrors.IOT(2, unit, Me.Paths(i).nSeg)
                                 For j = 1 To Me.Paths(i).nSeg
@@ -371,7 +371,7 @@ out_error:
                                 GlobalErrors.IOT(2, unit, tempName(j + 1))
                                 GlobalErrors.IOT(2, unit, .departurePath & "_" & .departureSegment)
                                 GlobalErrors.IOT(2, unit, .preferredTerminalPath & "_" & .preferredTerminalSegment)
-                                If (.intersectedPath <> "") Then
+                                If (Me.GetPathWithName(.intersectedPath) > 0) Then
                                     i = Me.GetPathWithName(.intersectedPath)
                                     GlobalErrors.IOT(2, unit, Me.Paths(i).nSeg)
                                     For k = 1 To Me.Paths(i).nSeg

@@ -48,7 +48,7 @@ Public Class PropVsTempClass
             Next I
         Else
             'polynomial case
-            For TDiff = Tmin To Tmax Step (Tmax - Tmin) / 100
+            For TDiff = Tmin To Tmax Step If(Tmax = Tmin, 1, (Tmax - Tmin) / 100)
                 DataAsPDFline.AddPoint(TDiff, Poly_c0 + Poly_c1 * TDiff + Poly_c2 * TDiff * TDiff)
             Next TDiff
         End If

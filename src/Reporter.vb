@@ -282,7 +282,7 @@ Public Class Reporter
     Public Sub PopulateReport()
         myLading = GetLadingNamed(Inputs.LadingName)
         Dim SplitList As List(Of String)
-        Dim pID As Integer = GetPRVModelID(Inputs.PRVModelName)
+        Dim pID As Integer = If(Inputs.UsePRVDB = 1, GetPRVModelID(Inputs.PRVModelName), 0)
         ' An ID of 0 or less means no advanced relief device; myPRV then stays as it was, and
         ' Nothing selects the "Basic Model" text.
         If pID > 0 Then myPRV = General.PRVs(GetPRVModelID(Inputs.PRVModelName))

@@ -55,8 +55,8 @@ Public Class pdfWriter
     Public Sub New()
 
         ' Each entry is a PDF stroke-colour operator followed by a 2-point line width, indexed by
-        ' series. Callers that index by path or curve number (myColors(iPath), myColors(mult - 1))
-        ' can use at most these 9 entries.
+        ' series. The PRV path plot cycles through them; myColors(mult - 1) can use at most these
+        ' 9 entries.
         myColors.Add(" .8 .3 .3 RG 2 w ")
         myColors.Add(" .3 .3 .8 RG 2 w ")
         myColors.Add(" .2 .5 .2 RG 2 w ")
@@ -522,7 +522,7 @@ Public Class pdfWriter
                 Dim myGraphObj As New pdfGraph(currentPage, "", p1, gSize, "Pressure (psi-g)", "Fraction Open")
                 myGraph.Add(myGraphObj)
                 For iPath = 0 To myPRVData.pdfPaths.Line.Count - 1
-                    myGraph(plotID).AddData(myPRVData.pdfPaths.Line(iPath), myPRVData.pdfPaths.Line(iPath).myLabel, myColors(iPath))
+                    myGraph(plotID).AddData(myPRVData.pdfPaths.Line(iPath), myPRVData.pdfPaths.Line(iPath).myLabel, myColors(iPath Mod myColors.Count))
                 Next
                 myGraph(plotID).CreateAllGraphElements()
             End If
@@ -675,11 +675,11 @@ Public Class pdfWriter
 
 
 
-            ' Note, this code for drawing various plots assumes at least 1 plot on the left side (and then a nonzero number on extra pages)
+            ' A model with no plots gets a one-cell grid that stays empty. Creep strain counts only with Larson-Miller.
 
             ' Must specify the number of plots which are active:
             Dim NumberStrengthPlots As Integer = 0
-            If myReport.myStrength.UseCreepStrain Then
+            If myReport.myStrength.UseCreepStrain = 1 And myReport.myStrength.UseLarsonMiller = 1 Then
                 NumberStrengthPlots += 1
             End If
             If myReport.myStrength.UseLarsonMiller Then
@@ -696,7 +696,7 @@ Public Class pdfWriter
             If NumberStrengthPlots > 2 Then
                 myGrid = New pdfGrid(New pdfPoint(myPDFlayout.LeftMargin, StartLocation + 10), New pdfPoint(myPDFlayout.RightEnd, myPDFlayout.BotMargin), NumberStrengthPlots, colsOfPlots)
             Else
-                myGrid = New pdfGrid(New pdfPoint(myPDFlayout.LeftMargin, StartLocation + 10), New pdfPoint(myPDFlayout.RightEnd, StartLocation - 160), NumberStrengthPlots, colsOfPlots)
+                myGrid = New pdfGrid(New pdfPoint(myPDFlayout.LeftMargin, StartLocation + 10), New pdfPoint(myPDFlayout.RightEnd, StartLocation - 160), Math.Max(NumberStrengthPlots, 1), colsOfPlots)
 
             End If
 
@@ -737,7 +737,7 @@ Public Class pdfWriter
             End If
             '===================================================================================================================================
             ' Total Creep Strain relation:
-            If myReport.myStrength.UseCreepStrain Then
+            If myReport.myStrength.UseCreepStrain = 1 And myReport.myStrength.UseLarsonMiller = 1 Then
                 Dim p1 As pdfPoint
                 countThisPagesPlots += 1
                 p1 = myGrid.graphPosition(countThisPagesPlots)

@@ -9,6 +9,7 @@ Public Module TestSupport
         Dim work As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "belvanex_tests_" & Guid.NewGuid().ToString("N"))
         System.IO.Directory.CreateDirectory(work)
         ChDir(work)
+        UserDir = work
         BELVANEX_cpp_exe = InstallDir & "\Comp_cpp.exe"
         CurrentOutputFile = "output.dat"
         CurrentReportFile = "report.dat"
