@@ -856,7 +856,7 @@ Start:
     Private Sub SendSelectedToRegressionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SendSelectedToRegressionToolStripMenuItem.Click
         CurrentDBID = Grid1.CurrentCellAddress.Y + 1
 
-        If CurrentDBID <= 0 Then
+        If CurrentDBID <= 0 Or CurrentDBID > NumDatabase Then
             MsgBox("Select an analysis first.")
             Exit Sub
         End If

@@ -79,10 +79,10 @@ Public Class RegressionMain
 
 
     Private Sub RunSelected_Click(sender As Object, e As EventArgs) Handles RunSelected.Click
-        ' CurrentCellAddress.Y is -1 when no cell is current, which gives 0 here and is caught
-        ' below.
+        ' CurrentCellAddress.Y is -1 when no cell is current, which gives 0 here, and the empty
+        ' last row gives NumRegression + 1; both are caught below.
         CurrentRTID = Grid1.CurrentCellAddress.Y + 1
-        If CurrentRTID <= 0 Then
+        If CurrentRTID <= 0 Or CurrentRTID > NumRegression Then
             MsgBox("Select an analysis first.")
             Exit Sub
         End If
@@ -131,19 +131,19 @@ Public Class RegressionMain
                 Chart2D1_1.Clear()
                 Chart2D1_2.Clear()
                 Chart2D1_3.Clear()
-                Call UpperLeft("CPP_Output.Dat", 1)
-                Call UpperRight("CPP_Output.Dat", 1)
-                Call LowerLeft("CPP_Output.Dat", 1)
-                Call LowerRight("CPP_Output.Dat", 1)
+                Call UpperLeft("cpp_output.dat", 1)
+                Call UpperRight("cpp_output.dat", 1)
+                Call LowerLeft("cpp_output.dat", 1)
+                Call LowerRight("cpp_output.dat", 1)
                 Call UpperLeft("Regression_" & RegressionDatabase(TestID).Name & "_cpp_output.dat", 0)
                 Call UpperRight("Regression_" & RegressionDatabase(TestID).Name & "_cpp_output.dat", 0)
                 Call LowerLeft("Regression_" & RegressionDatabase(TestID).Name & "_cpp_output.dat", 0)
                 Call LowerRight("Regression_" & RegressionDatabase(TestID).Name & "_cpp_output.dat", 0)
             Else
-                Call UpperLeft("CPP_Output.Dat", 0)
-                Call UpperRight("CPP_Output.Dat", 0)
-                Call LowerLeft("CPP_Output.Dat", 0)
-                Call LowerRight("CPP_Output.Dat", 0)
+                Call UpperLeft("cpp_output.dat", 0)
+                Call UpperRight("cpp_output.dat", 0)
+                Call LowerLeft("cpp_output.dat", 0)
+                Call LowerRight("cpp_output.dat", 0)
             End If
             ' The designer leaves the axes as Nothing, so these labels are set only after the plot
             ' calls above have added data.
@@ -283,7 +283,7 @@ Public Class RegressionMain
         Dim UserInput As UserInput
 
         CurrentRTID = Grid1.CurrentCellAddress.Y + 1
-        If CurrentRTID < 1 Then Exit Sub
+        If CurrentRTID < 1 Or CurrentRTID > NumRegression Then Exit Sub
         Unit_Test = RegressionDatabase(CurrentRTID).UnitTest
         If Unit_Test = "NULL" Then
             UserInput = RegressionDatabase(CurrentRTID)
@@ -372,7 +372,7 @@ Public Class RegressionMain
     End Sub
     Private Sub Delete_Click(sender As Object, e As EventArgs) Handles Delete.Click
         CurrentRTID = Grid1.CurrentCellAddress.Y + 1
-        If CurrentRTID < 1 Then Exit Sub
+        If CurrentRTID < 1 Or CurrentRTID > NumRegression Then Exit Sub
         Call DeleteRegressionCase(CurrentRTID)
     End Sub
     ''' <summary>
@@ -398,7 +398,7 @@ Public Class RegressionMain
     ''' </summary>
     Private Sub SendToMain_Click(sender As Object, e As EventArgs) Handles SendToMain.Click
         CurrentRTID = Grid1.CurrentCellAddress.Y + 1
-        If CurrentRTID < 1 Then Exit Sub
+        If CurrentRTID < 1 Or CurrentRTID > NumRegression Then Exit Sub
         Call InsertNewEntry()
         CurrentDBID = NumDatabase
         CopyUserInput(RunDatabase(NumDatabase), RegressionDatabase(CurrentRTID))
@@ -586,7 +586,7 @@ L0:
     ''' <summary>
     ''' Columns are 1-based and separated by one or more spaces; leading spaces are skipped. For
     ''' example, GetCol("  1.5  2.25 3", 2) returns 2.25, and column 3 returns 3, read to the end of
-    ''' the line.
+    ''' the line. A column past the end of the line gives 0.
     ''' </summary>
     Public Function GetCol(line As String, col As Int32) As Single
         Dim Value As Single
@@ -596,6 +596,7 @@ L0:
         Dim ColCount As Integer = 0
         Dim ICHR As Integer = 1
         Do
+            If ICHR > Len(line) Then Exit Do
             chr = Mid(line, ICHR, 1)
             If chr = " " Then
                 XN = True

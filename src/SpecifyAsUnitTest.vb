@@ -31,9 +31,10 @@ Public Class SpecifyAsUnitTest
             Else ' Don't add unit tests already in use
                 Dim UnitTestAlreadyInUse As Boolean = False
                 ' Both tables are read 1-based, through their counts; a folder matching any run or
-                ' regression entry is hidden.
+                ' regression entry is hidden, except the selected analysis' own, which Load
+                ' preselects.
                 For i = 1 To NumDatabase
-                    If myDirectory.Name = RunDatabase(i).UnitTest Then
+                    If i <> CurrentDBID And myDirectory.Name = RunDatabase(i).UnitTest Then
                         UnitTestAlreadyInUse = True
                     End If
                 Next
