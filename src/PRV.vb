@@ -315,8 +315,8 @@ out_error:
                             ' The terminals are every segment of the intersected path, named
                             ' Name_1 to Name_nSeg. An intersectedPath naming no path (unset,
                             ' "not specified" or deleted) writes a terminal count of 0.
-                            If (Me.GetPathWithName(.intersectedPath) > 0) Then
-                                i = Me.GetPathWithName(.intersectedPath)
+                            i = Me.GetPathWithName(.intersectedPath)
+                            If (i > 0) Then
                                 GlobalErrors.IOT(2, unit, Me.Paths(i).nSeg)
                                 For j = 1 To Me.Paths(i).nSeg
                                     GlobalErrors.IOT(2, unit, Me.Paths(i).Name & "_" & CStr(j))
@@ -371,8 +371,8 @@ out_error:
                                 GlobalErrors.IOT(2, unit, tempName(j + 1))
                                 GlobalErrors.IOT(2, unit, .departurePath & "_" & .departureSegment)
                                 GlobalErrors.IOT(2, unit, .preferredTerminalPath & "_" & .preferredTerminalSegment)
-                                If (Me.GetPathWithName(.intersectedPath) > 0) Then
-                                    i = Me.GetPathWithName(.intersectedPath)
+                                i = Me.GetPathWithName(.intersectedPath)
+                                If (i > 0) Then
                                     GlobalErrors.IOT(2, unit, Me.Paths(i).nSeg)
                                     For k = 1 To Me.Paths(i).nSeg
                                         GlobalErrors.IOT(2, unit, Me.Paths(i).Name & "_" & CStr(k))

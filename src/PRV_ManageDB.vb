@@ -90,12 +90,7 @@ Public Class PRV_ManageDB
         'Deletes the current PRV (the last one clicked)
         Dim i As Integer
 
-        ' curPRV is 1-based, so 0 means nothing is selected. It can also exceed NumPRVs after a
-        ' delete.
-        If curPRV = 0 OrElse curPRV > NumPRVs Then
-            MsgBox("Click on a PRV first.")
-            Exit Sub
-        End If
+        If Not PRVChosen() Then Exit Sub
         ' Removes the entry by shifting each later one down a slot, then trims the last slot. For
         ' example, deleting 2 of 4 copies 3 into 2 and 4 into 3, then sizes the array to 3.
         For i = curPRV To NumPRVs - 1
@@ -109,16 +104,28 @@ Public Class PRV_ManageDB
 
     Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles EditButton.Click
         'Opens the editor for the highlighted PRV
-        If curPRV = 0 OrElse curPRV > NumPRVs Then MsgBox("Click on a PRV first.") : Exit Sub
+        If Not PRVChosen() Then Exit Sub
         PRV_Edit.ShowDialog()
         ' Refreshes the list because the editor can change the model's name.
         UpdateList()
     End Sub
     Private Sub CopyButton_Click(sender As Object, e As EventArgs) Handles CopyButton.Click
         'Copies a PRD variable into a buffer so it can be pasted later.
-        If curPRV = 0 OrElse curPRV > NumPRVs Then MsgBox("Click on a PRV first.") : Exit Sub
+        If Not PRVChosen() Then Exit Sub
         MyPRV.Copy(PRVs(curPRV))
     End Sub
+
+    ''' <summary>
+    ''' curPRV is 1-based, so 0 means nothing is selected. It can also exceed NumPRVs after a
+    ''' delete. Either way the user is asked to click on a PRV and False is returned.
+    ''' </summary>
+    Private Function PRVChosen() As Boolean
+        If curPRV = 0 OrElse curPRV > NumPRVs Then
+            MsgBox("Click on a PRV first.")
+            Return False
+        End If
+        Return True
+    End Function
 
     Private Sub PasteButton_Click(sender As Object, e As EventArgs) Handles PasteButton.Click
         'Pastes a PRD located in the buffer created by the Copy button.

@@ -87,10 +87,7 @@ Finish:
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         Dim I As Integer
 
-        If General.CurStrength = 0 OrElse General.CurStrength > General.NumStrength Then
-            MsgBox("Click on a strength model first.")
-            Exit Sub
-        End If
+        If Not StrengthModelChosen() Then Exit Sub
 
         ' Shifts each later model down one slot so order is kept, then the last slot is dropped.
         ' Example: with 4 models, deleting 2 copies 3 into 2 and 4 into 3, leaving 3.
@@ -108,17 +105,29 @@ Finish:
 
     Private Sub EditButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditButton.Click
 
-        If General.CurStrength = 0 OrElse General.CurStrength > General.NumStrength Then MsgBox("Click on a strength model first.") : Exit Sub
+        If Not StrengthModelChosen() Then Exit Sub
         StrengthModel_Edit.ShowDialog()
         UpdateList()
 
     End Sub
 
     Private Sub CopyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyButton.Click
-        If General.CurStrength = 0 OrElse General.CurStrength > General.NumStrength Then MsgBox("Click on a strength model first.") : Exit Sub
+        If Not StrengthModelChosen() Then Exit Sub
         MyStrength.Copy(General.Strength(General.CurStrength))
 
     End Sub
+
+    ''' <summary>
+    ''' False, after asking the user to click on one, when CurStrength names no model (0, or past
+    ''' the end after a delete).
+    ''' </summary>
+    Private Function StrengthModelChosen() As Boolean
+        If General.CurStrength = 0 OrElse General.CurStrength > General.NumStrength Then
+            MsgBox("Click on a strength model first.")
+            Return False
+        End If
+        Return True
+    End Function
 
     Private Sub PasteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteButton.Click
 

@@ -195,7 +195,7 @@ Public Class TPS_RawMat_Edit
 
         Refresh_TSwitch()
 
-        myRaw.Changed = True
+        If General.NumTPS_RawMat > 0 Then General.TPS_RawMat(General.NumTPS_RawMat).Changed = True
 
     End Sub
 
@@ -241,7 +241,11 @@ Public Class TPS_RawMat_Edit
         TS_Delete.Enabled = False
         TS_PAste.Enabled = False
 
-        myRaw.Changed = True
+        If (General.NumTPS_RawMat > 0) Then
+
+            General.TPS_RawMat(General.NumTPS_RawMat).Changed = True
+
+        End If
 
     End Sub
 
