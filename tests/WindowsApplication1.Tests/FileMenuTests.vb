@@ -147,7 +147,6 @@ Public Class FileMenuTests
     <Fact>
     Public Sub CloseEmptiesTheGridAndUnlocks()
         OpenShippedDatabase()
-        UserDir = CurDir()
         Dim main = MainWindow()
         Dim file As String = CurrentUnifiedDBFile
         DisplayRunDatabase(main.Grid1)
@@ -170,7 +169,6 @@ Public Class FileMenuTests
     <Fact>
     Public Sub ExitStepsLeaveNoTemporaryFileAndUnlock()
         OpenShippedDatabase()
-        UserDir = CurDir()
         SaveChangesPrompt()
         GlobalErrors.Unlock_File_WithName(CurrentUnifiedDBFile)
         Assert.Equal({"BELVANEX_Default.udb"}, System.IO.Directory.GetFiles(CurDir()).Select(Function(f) System.IO.Path.GetFileName(f)).ToArray())

@@ -176,7 +176,6 @@ Public Class GuidanceExchangeTests
     ''' </summary>
     Private Sub WriteOldDbFiles(ParamArray names As String())
         OpenShippedDatabase()
-        UserDir = CurDir()
         NumTPS_RawMat = 1 : ReDim TPS_RawMat(1) : TPS_RawMat(1) = New TPS_RawMatClass : TPS_RawMat(1).Name = "Old steel"
         NumTPS_Component = 1 : ReDim TPS_Component(1) : TPS_Component(1) = New TPS_ComponentClass : TPS_Component(1).Name = "Old layer"
         NumTPS = 1 : ReDim TPS(1) : TPS(1) = New TPSClass : TPS(1).Name = "Old TPS" : TPS(1).AddComp("Old layer", 0)

@@ -76,7 +76,6 @@ Public Class PRDStrengthTests
     <Fact>
     Public Sub PrdManagerNewCopyPasteDeleteAndCancelRestores()
         OpenShippedDatabase()
-        UserDir = CurDir() ' the user files folder, where the manager keeps its Cancel backup
         AddPrv(GeneralizedValve("Kept"))
         Dim m As New PRV_ManageDB
         Raise(m, "PRV_ManageDB_Load")
@@ -251,7 +250,6 @@ Public Class PRDStrengthTests
     <Fact>
     Public Sub StrengthManagerNewCopyPasteDeleteAndCancelRestores()
         OpenShippedDatabase()
-        UserDir = CurDir() ' the user files folder, where the manager keeps its Cancel backup
         Dim kept As New StrengthModel
         kept.Name = "Kept"
         kept.Eps_vs_Temp.PrepareArrays(2)
