@@ -115,9 +115,9 @@ Public Class BELVANEX_Advisor
 
     End Sub
     ''' <summary>
-    ''' Each "{" opens a new entry, and characters are kept until the next "}". Text after an inner
-    ''' "}" is dropped. Example: "\contentsline {section}{\numberline {1.1}Title}{8}{section.1.1}"
-    ''' gives "section", "\numberline ", "1.1", "8", "section.1.1". The subsubsection sample line
+    ''' Each outer "{" opens a new entry, and characters are kept until its matching "}". An inner
+    ''' braced group and the text before it in that entry are dropped. Example: "\contentsline {section}{\numberline {1.1}Title}{8}{section.1.1}"
+    ''' gives "section", "Title", "8", "section.1.1". The subsubsection sample line
     ''' gives "subsubsection", its title, "17", "chapter*.8". An input with no "{" gives an empty
     ''' list.
     ''' </summary>
@@ -126,19 +126,24 @@ Public Class BELVANEX_Advisor
         'If the user's manual has a subsubsection that spans multiple lines, this algorithm will find it
         'This being said, it's brittle -- weird text will likely cause a crash/incorrect behavior.
         Dim bracketed As Boolean
+        Dim depth As Integer
         Dim results As New List(Of String)
         Dim thischar As String
         For i = 0 To Len(instr) - 1
             thischar = instr.substring(i, 1)
             If thischar = "{" Then
                 bracketed = True
+                depth += 1
             End If
             If thischar = "}" Then
-                bracketed = False
+                depth = Math.Max(depth - 1, 0)
+                bracketed = (depth > 0)
             End If
             If bracketed Then
                 If thischar = "{" Then
-                    results.Add("")
+                    If depth = 1 Then results.Add("")
+                ElseIf thischar = "}" Then
+                    results(results.Count - 1) = ""
                 Else
                     results(results.Count - 1) += thischar
                 End If
@@ -175,11 +180,11 @@ Public Class BELVANEX_Advisor
             L = LineInput(FileUnit)
             tmplist = GetBracedStrings(L)
 
-            ' Every line must yield at least two braced fields, or indexing fails. For a
-            ' subsubsection line the key is its title and the stored value is "subsubsection". All
-            ' numbered lines share the key "\numberline ".
+            ' Every line must yield at least four braced fields, or indexing fails. Each line is
+            ' keyed by its title, and the stored value is its named destination, such as
+            ' "section.1.1" or "chapter*.8".
             Section = tmplist(1)
-            SubSection = tmplist(0)
+            SubSection = tmplist(3)
             ' A repeated key appends to its list instead of replacing it.
             If Not TOC.Keys.Contains(Section) Then
                 ' it's a new "section" field -- create a list of 1
@@ -226,14 +231,14 @@ Public Class BELVANEX_Advisor
         Return Nothing
     End Function
     ''' <summary>
-    ''' On a match this also sets currentTopic, before the caller makes any further checks.
+    ''' On a match whose PowerPointSubDir is not "NONE", this also sets currentTopic.
     ''' </summary>
     Private Function GetTopicObj_FromDisplayName(ByRef _DisplayName As String) As BELVANEX_Advisor_Topic
         Dim tmpTopicObj As BELVANEX_Advisor_Topic
         For i = 0 To myTopics.Count - 1
             tmpTopicObj = myTopics(i).GetTopicBasedOnDisplayName(_DisplayName)
             If tmpTopicObj IsNot Nothing Then
-                currentTopic = tmpTopicObj.PowerPointSubDir
+                If tmpTopicObj.PowerPointSubDir <> "NONE" Then currentTopic = tmpTopicObj.PowerPointSubDir
                 Return tmpTopicObj
             End If
         Next
