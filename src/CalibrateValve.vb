@@ -124,7 +124,7 @@ Public Class CalibrateValve
         Dim unitid As Integer = GlobalErrors.Open_File_GetUnitID("Calibration.dat", 1, "RunRow", "Unable to open Calibration.dat file.", "Contact the developer.")
         ' Returns with ErrorVal still 0, so RunAll carries on with the next row.
         If unitid = 0 Then  'abort
-            Grid1.Item(2, row - 1).Value = "Error"
+            Grid1.Item(3, row - 1).Value = "Error"
             Exit Sub  'bad file name
         End If
 
@@ -461,7 +461,7 @@ Public Class CalibrateValve
 
         Dim i As Integer
 
-        For i = 1 To Grid1.RowCount
+        For i = 1 To Grid1.RowCount - 1
             ' Each line holds the x value and the y value, separated by five spaces.
             Dim outstr As String = Grid1(xcol, i - 1).Value & "     " & Grid1(ycol, i - 1).Value
             GlobalErrors.IOT(2, unitid, outstr)
