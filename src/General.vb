@@ -243,7 +243,7 @@ Module General
         PRDusedBy = False
 
         For i = 1 To numSetups
-            PRDusedBy = PRDusedBy Or ((Not setups(i).UsePRVDB) And (setups(i).PRVModelName = PRDname))
+            PRDusedBy = PRDusedBy Or (setups(i).UsePRVDB And (setups(i).PRVModelName = PRDname))
         Next i
 
     End Function
@@ -349,6 +349,7 @@ Module General
             If (i = 1) And (Not LookingAtSpace) Then
                 numcol = numcol + 1
                 LastCharSpace = False
+                If numcol = col And StartChar = 0 Then StartChar = i
             Else
                 If Not LookingAtSpace Then
                     If LastCharSpace Then numcol = numcol + 1
@@ -648,7 +649,7 @@ Module General
 
     End Sub
 
-    Sub ScreenDataTransfer_Int(ByVal FromScreenOrToScreen As String, ByVal val As Integer, _
+    Sub ScreenDataTransfer_Int(ByVal FromScreenOrToScreen As String, ByRef val As Integer, _
                             ByVal Text As TextBox)
         If FromScreenOrToScreen = "FromScreen" Then
             If IsNumeric(Text.Text) Then val = CInt(CSng(Text.Text))
@@ -929,7 +930,7 @@ end_display:
     End Function
 
 
-    Sub IO(ByVal ioval, ByVal Unit, ByVal value)
+    Sub IO(ByVal ioval, ByVal Unit, ByRef value)
         'changes the input to output or output to input based
         'on the value of ioval global.
         If ioval = 1 Then
@@ -941,7 +942,7 @@ end_display:
     End Sub
 
     Function OpenTextStream(ByVal ioval As Integer, ByVal FileName As String, _
-                            ByVal ts As Object) As Boolean
+                            ByRef ts As Object) As Boolean
         'This function opens the file as a read stream if the ioval is 1
         'and also a write stream for ioval of 2.
 
