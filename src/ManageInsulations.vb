@@ -56,8 +56,13 @@ Public Class ManageInsulations
 
         ReDim Preserve Insulation(NumInsulation)
         Insulation(NumInsulation) = New InsulationClass
-        ' The running count makes default names differ, e.g. the fifth model gets " 5" appended.
-        Insulation(NumInsulation).Name = Insulation(NumInsulation).Name & " " & NumInsulation
+        ' The running count, raised past any name already taken, makes default names differ,
+        ' e.g. the fifth model gets " 5" appended.
+        Dim Suffix As Integer = NumInsulation
+        Do While InsulationWithName(Insulation(NumInsulation).Name & " " & Suffix) IsNot Nothing
+            Suffix += 1
+        Loop
+        Insulation(NumInsulation).Name = Insulation(NumInsulation).Name & " " & Suffix
 
     End Sub
 
@@ -121,6 +126,9 @@ Public Class ManageInsulations
         NewInsulation()
         Insulation(NumInsulation).CopyFrom(TmpInsulation)
         Insulation(NumInsulation).Name &= "_Copy"
+        Do While InsulationWithName(Insulation(NumInsulation).Name) IsNot Insulation(NumInsulation)
+            Insulation(NumInsulation).Name &= "_Copy"
+        Loop
         ' Appending one row keeps the list aligned with the array, because the pasted model is
         ' always last.
         List1.Items.Add(Insulation(NumInsulation).Name)
@@ -171,7 +179,7 @@ Public Class ManageInsulations
     End Sub
 
     Private Sub List1_DoubleClick(sender As Object, e As EventArgs) Handles List1.DoubleClick
-        If List1.Items.Count > 0 Then
+        If List1.Items.Count > 0 AndAlso List1.SelectedIndex >= 0 Then
             EditButton.Enabled = True
             CopyButton.Enabled = True
             Edit()

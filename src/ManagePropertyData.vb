@@ -60,10 +60,14 @@ Public Class ManagePropertyData
         ReDim Preserve Lading(NumLading)
         Lading(NumLading) = New LadingData
 
-        ' The index is appended to the fresh entry's name; for example, the fifth lading gets its
-        ' default name plus " 5". Lookups go by displayed name, so names must differ for each
-        ' entry to be reachable.
-        Lading(NumLading).Name = Lading(NumLading).Name & " " & NumLading
+        ' The index, raised past any name already taken, is appended to the fresh entry's name;
+        ' for example, the fifth lading gets its default name plus " 5". Lookups go by displayed
+        ' name, so names must differ for each entry to be reachable.
+        Dim Suffix As Integer = NumLading
+        Do While LadingWithName(Lading(NumLading).Name & " " & Suffix) IsNot Nothing
+            Suffix += 1
+        Loop
+        Lading(NumLading).Name = Lading(NumLading).Name & " " & Suffix
 
         ' New ladings are set to single species so EditLading will open the editor for them.
         If aCopy = False Then Lading(NumLading).IsMultiSpecies = 0

@@ -41,6 +41,22 @@ Public Class TPSTests
     End Sub
 
     <Fact>
+    Public Sub BasicTpsNamesStayUniqueAfterDeleteAndRepeatedPaste()
+        OpenShippedDatabase()
+        Dim f = OpenBasicTps()
+        Raise(f, "NewButton_Click")
+        Raise(f, "NewButton_Click")
+        f.List1.SelectedIndex = 1
+        Raise(f, "DeleteButton_Click")
+        Raise(f, "NewButton_Click")
+        f.List1.SelectedIndex = 0
+        Raise(f, "CopyButton_Click")
+        Raise(f, "PasteButton_Click")
+        Raise(f, "PasteButton_Click")
+        Assert.Equal({"Example 1", "Default Insulation 3", "Default Insulation 4", "Example 1_Copy", "Example 1_Copy_Copy"}, Items(f.List1))
+    End Sub
+
+    <Fact>
     Public Sub BasicTpsButtonsWithNothingSelectedDoNothing()
         OpenShippedDatabase()
         Dim f = OpenBasicTps()
