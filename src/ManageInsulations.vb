@@ -15,11 +15,12 @@ Public Class ManageInsulations
         Dim InUnitID As Integer = GlobalErrors.Open_File_GetUnitID(tmpFile, 2, "Manage Insulations Window",
                                                                    GlobalErrors.Standard_LoadBackup_Error,
                                                                    GlobalErrors.Standard_LoadBackup_Action)
-        If InUnitID = 0 Then Return
         ' Snapshot the current models before any edit so Cancel can restore them. If the file
-        ' could not be opened, the list stays empty and the form is not moved.
-        IO_InsulationDataFile_CommandDriven(2, InUnitID) 'The user saved the insulations. Get them from the save file
-        GlobalErrors.Close_File_WithUnitID(InUnitID)
+        ' could not be opened, no snapshot is written.
+        If InUnitID <> 0 Then
+            IO_InsulationDataFile_CommandDriven(2, InUnitID) 'The user saved the insulations. Get them from the save file
+            GlobalErrors.Close_File_WithUnitID(InUnitID)
+        End If
 
         Me.Location = Main.Location
         PopulateList()

@@ -14,11 +14,11 @@ Public Class ManagePropertyData
 
 
         aUnitID = GlobalErrors.Open_File_GetUnitID(tmpFile, 2, "Lading Data Management Window", GlobalErrors.Standard_LoadBackup_Error, GlobalErrors.Standard_LoadBackup_Action)
-        ' If the backup cannot be opened, the window's position and the list are never set up, so
-        ' the list stays empty.
-        If aUnitID = 0 Then Exit Sub
-        Call IO_LadingDataFile_CommandDriven(2, aUnitID)
-        Call GlobalErrors.Close_File_WithUnitID(aUnitID)
+        ' If the backup cannot be opened, no backup is written.
+        If aUnitID <> 0 Then
+            Call IO_LadingDataFile_CommandDriven(2, aUnitID)
+            Call GlobalErrors.Close_File_WithUnitID(aUnitID)
+        End If
 
         Me.Location = Main.Location
 

@@ -16,11 +16,11 @@ Public Class ManageSpeciesData
         '
         tmpFile = UserDir & "\Species_backup.db" & ThisSessionDateTime
         UnitID = GlobalErrors.Open_File_GetUnitID(tmpFile, Keyword.WRITE_v1, Title, GlobalErrors.Standard_LoadBackup_Error, GlobalErrors.Standard_LoadBackup_Action)
-        ' A zero unit ID means the backup could not be opened, and the form is then left
-        ' unpositioned with an empty grid.
-        If UnitID = 0 Then Exit Sub
-        ReadOK = IO_SpeciesDataFile_CommandDriven(Keyword.WRITE_v1, UnitID)
-        GlobalErrors.Close_File_WithUnitID(UnitID)
+        ' A zero unit ID means the backup could not be opened, and no backup is then written.
+        If UnitID <> 0 Then
+            ReadOK = IO_SpeciesDataFile_CommandDriven(Keyword.WRITE_v1, UnitID)
+            GlobalErrors.Close_File_WithUnitID(UnitID)
+        End If
         Me.Location = Main.Location
         SetUpGrid()
     End Sub
@@ -132,6 +132,7 @@ Public Class ManageSpeciesData
         Dim Name As String
         '
         i = Grid.CurrentCellAddress.Y
+        If i < 0 Then Exit Sub
         Name = Grid(0, i).Value
         If MsgBox("Be aware that no check is made to ensure this species is not in use.  Proceed?", vbYesNo, "Query") = vbYes Then
             SpeciesDatabaseChanged = True

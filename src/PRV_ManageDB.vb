@@ -16,11 +16,11 @@ Public Class PRV_ManageDB
         ' Mode 2 writes the current set into the backup file that the Cancel button reads back
         ' with mode 1.
         unitID = GlobalErrors.Open_File_GetUnitID(tmpFile, 2, "PRV Manager Window", GlobalErrors.Standard_LoadBackup_Error, GlobalErrors.Standard_LoadBackup_Action)
-        ' If the backup cannot be opened, the list is not filled and the copy buffer is not
-        ' created.
-        If unitID = 0 Then Exit Sub
-        Call IO_PRVDatabaseFile_CommandDriven(2, unitID)
-        Call GlobalErrors.Close_File_WithUnitID(unitID)
+        ' If the backup cannot be opened, no backup is written.
+        If unitID <> 0 Then
+            Call IO_PRVDatabaseFile_CommandDriven(2, unitID)
+            Call GlobalErrors.Close_File_WithUnitID(unitID)
+        End If
 
         Me.Location = Main.Location
         MyPRV = New PRV

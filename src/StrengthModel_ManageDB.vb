@@ -10,13 +10,13 @@ Public Class StrengthModel_ManageDB
         ' The session timestamp keeps separate sessions from sharing one backup file.
         tmpFile = General.UserDir + "\Strength_backup.db" + General.ThisSessionDateTime
         unitID = General.GlobalErrors.Open_File_GetUnitID(tmpFile, 2, "Strength Model Manager", General.GlobalErrors.Standard_LoadBackup_Error, General.GlobalErrors.Standard_LoadBackup_Action)
-        ' A unit ID of 0 means the file could not be opened; the rest of loading is skipped.
-        If unitID = 0 Then GoTo Finish
+        ' A unit ID of 0 means the file could not be opened, and no backup is then written.
+        If unitID <> 0 Then
+            ' Writes the current list to the backup that the Cancel handler reads back with mode 1.
+            IO_StrengthDatabaseFile_CommandDriven(2, unitID)
 
-        ' Writes the current list to the backup that the Cancel handler reads back with mode 1.
-        IO_StrengthDatabaseFile_CommandDriven(2, unitID)
-
-        General.GlobalErrors.Close_File_WithUnitID(unitID)
+            General.GlobalErrors.Close_File_WithUnitID(unitID)
+        End If
 
         Location = Main.Location
 
@@ -24,7 +24,6 @@ Public Class StrengthModel_ManageDB
 
         UpdateList()
 
-Finish:
     End Sub
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim unitID As Integer

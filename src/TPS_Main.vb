@@ -122,9 +122,10 @@ Public Class TPS_Main
         tmpFile = UserDir + "\TPS_backup.db" + ThisSessionDateTime
 
         Dim unitID As Integer = GlobalErrors.Open_File_GetUnitID(tmpFile, FileFlag, "TPS Model Manager", GlobalErrors.Standard_LoadBackup_Error, GlobalErrors.Standard_LoadBackup_Action)
-        If unitID = 0 Then Exit Sub
-        IO_TPSDatabaseFile_CommandDriven(2, unitID)
-        GlobalErrors.Close_File_WithUnitID(unitID)
+        If unitID <> 0 Then
+            IO_TPSDatabaseFile_CommandDriven(2, unitID)
+            GlobalErrors.Close_File_WithUnitID(unitID)
+        End If
 
         TPS_Add.Enabled = False
         TPS_Delete.Enabled = False
