@@ -130,6 +130,7 @@ Public Class Manage_LOCK_message
             UserResponse = "Manage"
             Dim LocksFolder As New Manage_LOCK_files
             LocksFolder.ShowDialog()
+            LocksFolder.Dispose()
             Me.Close()
 
         End If
