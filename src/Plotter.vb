@@ -46,13 +46,13 @@ Public Class Plotter
             ' Rows with fewer than 8 decimal points (headings, text) are skipped, so a data row
             ' needs at least 8 values with a point in them.
             If NInStr(line, ".") < 8 Then Continue Do
-            N = N + 1
-            ' ReDim Preserve X(N) keeps N+1 slots, one more than used; after 3 rows X has 4
+            ' ReDim Preserve X(N + 1) keeps one slot more than the rows read; after 3 rows X has 4
             ' elements, and the copy below trims to 3.
-            ReDim Preserve X(N)
-            ReDim Preserve Y(N)
-            X(N - 1) = GetCol(line, 1)
-            Y(N - 1) = GetCol(line, col)
+            ReDim Preserve X(N + 1)
+            ReDim Preserve Y(N + 1)
+            X(N) = GetCol(line, 1)
+            Y(N) = GetCol(line, col)
+            N = N + 1
         Loop
 Get_OutFile0:
         GlobalErrors.Close_File_WithUnitID(InFileID)

@@ -469,13 +469,13 @@ Public Class RegressionMain
         While EOF(UnitID) = False
             ln = LineInput(UnitID)
             If ln.Contains("#") Then Continue While
-            Count += 1
-            ' ReDim Preserve leaves one spare slot; only the first Count values are copied out
-            ' below.
+            ' Count goes up only once the row is read, so a row that fails to convert is not
+            ' counted; only the first Count values are copied out below.
             ReDim Preserve X(Count)
             ReDim Preserve Y(Count)
-            X(Count - 1) = GetCol(ln, 1)
-            Y(Count - 1) = GetCol(ln, col)
+            X(Count) = GetCol(ln, 1)
+            Y(Count) = GetCol(ln, col)
+            Count += 1
 
         End While
 L0:
@@ -552,11 +552,11 @@ L0:
                 If NInStr(ln, ".") < 8 Then
                     Continue While
                 End If
-                Count += 1
                 ReDim Preserve X(Count)
                 ReDim Preserve Y(Count)
-                X(Count - 1) = GetCol(ln, 1)
-                Y(Count - 1) = GetCol(ln, col)
+                X(Count) = GetCol(ln, 1)
+                Y(Count) = GetCol(ln, col)
+                Count += 1
 
             End While
         End If
