@@ -281,6 +281,7 @@ Public Class ProductProperties_AddNew
         Form2.ReceiveProp(Prop)
 
         Form2.ShowDialog()
+        Form2.Dispose()
     End Sub
     '=====================================================================================================================
     Public Sub ReceiveLading(Incoming As LadingData)
@@ -310,6 +311,7 @@ Public Class ProductProperties_AddNew
             If NumChanged Then
                 ReportForm.ShowDialog()
             End If
+            ReportForm.Dispose()
         End If
 
         warningoutput = False
@@ -367,7 +369,7 @@ Public Class ProductProperties_AddNew
             Next i
 
             .Substance = (Option1.Checked = True)
-            .Emissivity = CSng(EmissivityText.Text)
+            If IsNumeric(EmissivityText.Text) Then .Emissivity = CSng(EmissivityText.Text)
 
             If Check2.Checked = True Then
                 .HasCriticalTemperature = True
@@ -375,7 +377,7 @@ Public Class ProductProperties_AddNew
                 .HasCriticalTemperature = False
             End If
 
-            .CriticalTemperature = CSng(Text3.Text)
+            If IsNumeric(Text3.Text) Then .CriticalTemperature = CSng(Text3.Text)
 
             ' Non-numeric molecular weights or bulk modulus keep their previous values.
             If IsNumeric(Text5.Text) Then .MolecularWeight_1 = CSng(Text5.Text)
@@ -395,8 +397,6 @@ Public Class ProductProperties_AddNew
             Close()
             Exit Sub
         End If
-
-        LadingsDatabaseChanged = True
 
         ' StoreInputs writes only into the working copy. If a check below exits early, the
         ' caller's lading stays unchanged and the dialog stays open.
@@ -470,6 +470,7 @@ Public Class ProductProperties_AddNew
 
         ' This is the only place the caller's object is updated. ReceiveLading must have been
         ' called first, or CallersLading is Nothing.
+        LadingsDatabaseChanged = True
         CallersLading.CopyFrom(MyLading)
         Me.Close()
     End Sub
@@ -501,5 +502,6 @@ Public Class ProductProperties_AddNew
         Dim Advisor As New BELVANEX_Advisor
         Advisor.currentTopic = "LadingEditing"
         Advisor.ShowDialog()
+        Advisor.Dispose()
     End Sub
 End Class
