@@ -242,7 +242,7 @@ Public Class ProductProperties_ThermalAdvanced
             Local_PolyOrTable = 1
         End If
         ' InputMethodVisibility sets this text again from Local_PolyOrTable.
-        PolyButton.Text = PolyButtonMessage(CallersProp.PolyOrTable)
+        PolyButton.Text = PolyButtonMessage(Local_PolyOrTable)
         InputMethodVisibility()
         ' Overwrites the current undo slot with the grid without raising undoLevel.
         GridToProp(undoProp(undoLevel))
@@ -449,6 +449,8 @@ Public Class ProductProperties_ThermalAdvanced
         Dim a As New DataGridViewColumn
         Dim columncount As Integer
         Dim rowcount As Integer
+        Dim colIndex As Integer
+        Dim colRows As Integer
 
         ' 999 remains if nothing is selected. In that case the early exit below keeps the previous
         ' CB contents.
@@ -456,17 +458,21 @@ Public Class ProductProperties_ThermalAdvanced
         CB_rowAnchor = 999
 
         columncount = 0
+        rowcount = 0
+        colIndex = 0
         For Each a In Grid1.Columns
-            columncount += 1
-            rowcount = 0
+            colIndex += 1
+            colRows = 0
             For I = 1 To Grid1.Rows.Count
                 If Grid1.Rows(I - 1).Cells(a.Name).Selected = True Then
-                    rowcount += 1
+                    colRows += 1
                     ' The anchors take the smallest 1-based column and row of any selected cell.
-                    CB_colAnchor = Math.Min(CB_colAnchor, columncount)
+                    CB_colAnchor = Math.Min(CB_colAnchor, colIndex)
                     CB_rowAnchor = Math.Min(CB_rowAnchor, I)
                 End If
             Next I
+            If colRows > 0 Then columncount = colIndex - CB_colAnchor + 1
+            rowcount = Math.Max(rowcount, colRows)
         Next a
 
         If rowcount = 0 Or columncount = 0 Then Exit Sub
@@ -480,7 +486,7 @@ Public Class ProductProperties_ThermalAdvanced
             I = 0
             For K = 0 To Grid1.Rows.Count - 1
                 If Grid1.Rows(K).Cells(a.Name).Selected = True Then
-                    CB(J, I) = Grid1(J, K).Value
+                    CB(J - CB_colAnchor + 1, I) = Grid1(J, K).Value
                     I += 1
                 End If
             Next K

@@ -188,6 +188,35 @@ Public Class LadingTests
     End Sub
 
     <Fact>
+    Public Sub TableEditorDeletesSecondColumnCellsAndCopiesUnevenSelections()
+        OpenShippedDatabase()
+        Dim prop = Lading(1).GetLoCProperty(1)
+        Dim t As New ProductProperties_ThermalAdvanced
+        t.ReceiveProp(prop)
+        Raise(t, "ProductProperties_ThermalAdvanced_Load")
+        t.Grid1.ClearSelection()
+        t.Grid1(1, 0).Selected = True
+        t.Grid1(1, 1).Selected = True
+        Raise(t, "Grid1_SelectionChanged")
+        Raise(t, "DeleteToolStripMenuItem1_Click")
+        Assert.Equal("", t.Grid1(1, 1).Value & "")
+        Assert.Equal(CStr(prop.GetT(1)), CStr(t.Grid1(0, 0).Value))
+
+        t.Grid1.ClearSelection()
+        t.Grid1(0, 2).Selected = True
+        t.Grid1(0, 3).Selected = True
+        t.Grid1(1, 2).Selected = True
+        Raise(t, "Grid1_SelectionChanged")
+        Raise(t, "CopyToolStripMenuItem_Click")
+        t.Grid1.ClearSelection()
+        t.Grid1(0, 10).Selected = True
+        Raise(t, "Grid1_SelectionChanged")
+        Raise(t, "PasteToolStripMenuItem_Click")
+        Assert.Equal(CStr(prop.GetT(4)), CStr(t.Grid1(0, 11).Value))
+        Assert.Equal(CStr(prop.GetVal(3)), CStr(t.Grid1(1, 10).Value))
+    End Sub
+
+    <Fact>
     Public Sub DensityEntryTurnsDefaultTableIntoSpecificVolumesAndCancelAborts()
         OpenShippedDatabase()
         Dim lad As New LadingData
