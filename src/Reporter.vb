@@ -327,7 +327,7 @@ Public Class Reporter
 
         ' The "at burst" values are the last row read from BELVANEX.plt. This needs at least one
         ' point per curve.
-        If TankSurvivalResult.Contains("burst") Then
+        If TankSurvivalResult IsNot Nothing AndAlso TankSurvivalResult.Contains("burst") Then
             Dim BTemp As String = LadingTemperature.Points(LadingTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
             Dim ITemp As String = MaxTankWallTemperature.Points(MaxTankWallTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
             Dim IPressure As String = PressureInsideTank.Points(PressureInsideTank.Points.Count - 1).coord(1) & " psi (at burst)"
@@ -462,7 +462,7 @@ Public Class Reporter
                                 FS_1(PressureInsideTank.Points(j).coord(1)), _
                                 FS_1(BurstPressure.Points(j).coord(1)), _
                                 FS_3(MassFraction.Points(j).coord(1)), _
-                                FS_2(FractionFilled.Points(j).coord(1)), _
+                                FS_3(FractionFilled.Points(j).coord(1)), _
                                 FS_2(ReleaseRate.Points(j).coord(1)))
             End If
         Next
