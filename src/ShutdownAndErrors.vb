@@ -87,7 +87,7 @@ Module ShutdownAndErrors
         Else
             Dim ReturnText As String = "" 'should inlude all higher error messages
             Dim count As Integer = 0
-            Do While True
+            Do Until ErrLogStream.AtEndOfStream
                 count += 1
                 If count > 300 Then
                     MsgBox("Over 300 lines in ErrorLog file.  Something is wrong.", vbOKOnly, "Internal Error")
