@@ -23,7 +23,7 @@ Public Class SpeciesData
         VaporPressure.name = "Vapor Pressure"
 
         SpecificHeat.Symbol = "Cp"
-        SpecificVolume.Symbol = "Cv"
+        SpecificVolume.Symbol = "v"
         HeatOfVaporization.Symbol = "Hv"
 
         VaporPressure.Symbol = "Pv"
