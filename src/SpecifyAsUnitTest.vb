@@ -72,6 +72,9 @@ Public Class SpecifyAsUnitTest
         End If
     End Sub
     Private Sub SaveAndClose()
+        If LB.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
         RunDatabase(CurrentDBID).UnitTest = LB.SelectedItem
         ' A folder named Alpha renames the run to UnitTest_Alpha.
         RunDatabase(CurrentDBID).Name = "UnitTest_" & LB.SelectedItem
