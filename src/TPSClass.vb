@@ -295,7 +295,7 @@ eh:     MsgBox("WARNING: Error writing TPS data")
         'Number of Layers
         GlobalErrors.IOT(2, input_UnitID, "*NumLayers")
 
-        GlobalErrors.IOT(2, input_UnitID, Components.Count)
+        GlobalErrors.IOT(2, input_UnitID, If(LIBRARY_or_LIST = "LIBRARY", num, Components.Count))
         GlobalErrors.IOT(2, input_UnitID, "")
 
         If LIBRARY_or_LIST = "LIBRARY" Then

@@ -403,4 +403,22 @@ Public Class TPSTests
         Assert.Contains("Foam1.tps", System.IO.File.ReadAllLines("input"))
         Assert.Contains("0.08", System.IO.File.ReadAllLines("Foam1.tps"))
     End Sub
+
+    <Fact>
+    Public Sub RunWithLibraryTpsCountsItsNamedLayers()
+        OpenShippedDatabase()
+        NumTPS_Component = 1
+        ReDim TPS_Component(1)
+        TPS_Component(1) = New TPS_ComponentClass With {.Name = "Blanket"}
+        NumTPS += 1
+        ReDim Preserve TPS(NumTPS)
+        TPS(NumTPS) = New TPSClass With {.Name = "Legacy"}
+        TPS(NumTPS).AddComp("Blanket", 0)
+
+        CopyUserInput(CurrentInputs, RunDatabase(1))
+        CurrentInputs.UseTPS = True
+        CurrentInputs.TPSName = "Legacy"
+        MakeComputationalInputFile()
+        Assert.Equal("1", InputLineAfter("*NumLayers"))
+    End Sub
 End Class
