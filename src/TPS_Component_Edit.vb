@@ -23,6 +23,7 @@ Public Class TPS_Component_Edit
     Dim segmentLockedInWithClick As Boolean
     Dim MousePositionOld, MousePositionCurrent As Point
     Dim MouseIsDown As Boolean
+    Dim lastRightClickMenu As ContextMenuStrip
 
     Sub Receive(ByRef incomingComponent As TPS_ComponentClass)
         'When called from the main form, the incoming TPS component info gets bassed via this subroutine by reference
@@ -48,9 +49,8 @@ Public Class TPS_Component_Edit
 
         'Step 2: be sure that the list will display the correct bulk material as selected by default
         Dim row As Integer
-        ' FindString selects the first item that begins with the text, ignoring case, which need
-        ' not be an exact match.
-        row = List_AvailableMats.FindString(myComponent.TPS_RawMat_Name)
+        ' FindStringExact selects the first item that matches the whole text, ignoring case.
+        row = List_AvailableMats.FindStringExact(myComponent.TPS_RawMat_Name)
         If row >= 0 Then
             List_AvailableMats.SelectedIndex = row
         Else
@@ -117,12 +117,14 @@ Public Class TPS_Component_Edit
             Dim eraser As New Pen(Color.White)
             eraser.Width = 20
             myGraphics.DrawArc(eraser, arcRect, Theta - 10, 20)
+            eraser.Dispose()
             Label_Theta.Text = CStr(angle_graphics2afftac(Theta)) & " degrees"
         End If
 
         Dim greenPen As New Pen(Color.Maroon)
         greenPen.Width = 2
         myGraphics.DrawArc(greenPen, arcRect, -90, 180)
+        greenPen.Dispose()
 
         Dim bluePen As New Pen(Color.Navy)
         Dim blueBrush As New SolidBrush(Color.Navy)
@@ -154,6 +156,8 @@ Public Class TPS_Component_Edit
             End If
 
         Next count
+        bluePen.Dispose()
+        blueBrush.Dispose()
     End Sub
 
     Private Sub DrawDoubleArcs(ByVal theta_begin As Single, ByVal theta_end As Single, ByVal theta_anchor As Single)
@@ -205,6 +209,7 @@ Public Class TPS_Component_Edit
                 myGraphics.DrawArc(thickPen, offsetThickRect, theta_end, arcSweep)
                 myGraphics.DrawArc(thickPen, offsetThickRect2, theta_end, arcSweep)
             End If
+            thickPen.Dispose()
 
         End With
 
@@ -281,6 +286,7 @@ Public Class TPS_Component_Edit
             Text_Coverage.Text = coverageOnDeck
             Dim bandPen As New Pen(Color.Maroon, 5)
             myGraphics.DrawArc(bandPen, arcRect, cAngles(seg), cAngles(seg + 1) - cAngles(seg))
+            bandPen.Dispose()
 
         End If
     End Sub
@@ -426,12 +432,14 @@ Public Class TPS_Component_Edit
             If todo = MsgBoxResult.Yes Then
                 Theta0 = Theta
                 'Add a new arc in which to specify a percent coverage (thermal protection)
-                cAngles.Add(Theta)
-                cAngles.Sort()
-                ' The new boundary is rounded to a whole degree and its segment starts at 100%;
-                ' the segment it splits keeps its value under its own lower bound. Coverage.Add
-                ' throws if a boundary already sits at that degree.
-                Coverage.Add(Theta, 100)
+                If Not cAngles.Contains(CInt(Theta)) Then
+                    cAngles.Add(Theta)
+                    cAngles.Sort()
+                    ' The new boundary is rounded to a whole degree and its segment starts at 100%;
+                    ' the segment it splits keeps its value under its own lower bound. Nothing is
+                    ' added if a boundary already sits at that degree.
+                    Coverage.Add(Theta, 100)
+                End If
             End If
             sweepNow = False
             UpdateDisplay()
@@ -447,6 +455,8 @@ Public Class TPS_Component_Edit
     Private Sub StandardRightClickMenu(ByVal location As Point)
         'When the user right-clicks the PictureBox, this gives a list of menu options for any selected curves.
         Dim MyRightClickMenu As New ContextMenuStrip
+        If lastRightClickMenu IsNot Nothing Then lastRightClickMenu.Dispose()
+        lastRightClickMenu = MyRightClickMenu
         Dim sAny(9) As ToolStripItem
         Dim numEntries As Integer = 2
         For count = 1 To numEntries
@@ -481,8 +491,8 @@ Public Class TPS_Component_Edit
                 Nselection = segmentSelected_Old
             End If
             ' segmentSelected_Old is -1 when no segment is under the mouse; nothing is deleted
-            ' then.
-            If Nselection < 0 Then Exit Sub
+            ' then, nor when only one segment remains.
+            If Nselection < 0 Or cAngles.Count < 3 Then Exit Sub
 
             cAngles.RemoveAt(Nselection)
             updateCoverage()
@@ -571,6 +581,11 @@ Public Class TPS_Component_Edit
     Private Sub Command2_Click(sender As Object, e As EventArgs) Handles Command2.Click
         Me.Close()
 
+    End Sub
+
+    Private Sub TPS_Component_Edit_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
+        If lastRightClickMenu IsNot Nothing Then lastRightClickMenu.Dispose()
     End Sub
 
     ''' <summary>
