@@ -192,6 +192,9 @@ _Exit_SetUpGrid:
         ' "_Copy" is appended to whatever name the entry holds after this copy.
         Lading(NumLading).CopyFrom(TmpLading)
         Lading(NumLading).Name = Lading(NumLading).Name & "_Copy"
+        Do While LadingWithName(Lading(NumLading).Name) IsNot Lading(NumLading)
+            Lading(NumLading).Name = Lading(NumLading).Name & "_Copy"
+        Loop
 
         ' A copy of a default becomes a user lading marked as based on a default. Property 2 takes
         ' the name, units and symbol of a fresh LadingData.

@@ -808,9 +808,12 @@ Public Class TPS_Main
     Private Sub TPS_Paste_Click(sender As Object, e As EventArgs) Handles TPS_Paste.Click
         Add_TPS()
         TPS(Cur_TPS).Copy(CB_TPS)
-        ' The buffer keeps its own name, so pasting twice gives two setups with the same "_Copy"
-        ' name.
+        ' The buffer keeps its own name, so a second paste takes another "_Copy" while the name
+        ' is taken.
         TPS(Cur_TPS).Name = TPS(Cur_TPS).Name + "_Copy"
+        Do While GetTPSID(TPS(Cur_TPS).Name) <> Cur_TPS
+            TPS(Cur_TPS).Name = TPS(Cur_TPS).Name + "_Copy"
+        Loop
 
         Refresh_TPS()
         ' Selecting by name picks the first matching list entry and fires

@@ -110,6 +110,9 @@ Public Class TPS_MatList_Edit
         ' The suffix is added after Copy so that Copy cannot overwrite it.
         TPS_RawMat(Cur_Raw).Copy(CB_Raw) '*Copies the material to the clipboard into the newly-created blank one
         TPS_RawMat(Cur_Raw).Name = TPS_RawMat(Cur_Raw).Name + "_Copy" 'Keeps them from having the same name
+        Do While GetTPS_RawMatID(TPS_RawMat(Cur_Raw).Name) <> Cur_Raw
+            TPS_RawMat(Cur_Raw).Name = TPS_RawMat(Cur_Raw).Name + "_Copy"
+        Loop
         Cur_Raw_Text.Text = ""
         Refresh_AllRawMat() 'Adds the node to the TVC list
         If NumTPS_RawMat > 0 Then TPS_RawMat(NumTPS_RawMat).Changed = True
@@ -165,6 +168,7 @@ Public Class TPS_MatList_Edit
         Call EditRaw.Receive(TPS_RawMat(Cur_Raw))
         ' ShowDialog blocks, so the refresh below shows the name after the edit.
         EditRaw.ShowDialog()
+        EditRaw.Dispose()
 
         'Refresh the combo_layer
         Call Refresh_AllRawMat()

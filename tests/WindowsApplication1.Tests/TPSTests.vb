@@ -317,6 +317,9 @@ Public Class TPSTests
         Raise(m, "Raw_Copy_Click")
         Raise(m, "Raw_Paste_Click")
         Assert.Equal({"Foam", "Foam_Copy"}, Items(m.AllRawMat_List))
+        Raise(m, "Raw_Paste_Click")
+        Assert.Equal("Foam_Copy_Copy", TPS_RawMat(3).Name)
+        Raise(m, "Raw_Delete_Click")
         Assert.NotSame(TPS_RawMat(1).k_vs_T(1), TPS_RawMat(2).k_vs_T(1))
 
         m.AllRawMat_List.SelectedIndex = 0
