@@ -38,10 +38,23 @@ Public Class TPS_Name_Edit
             End If
         Next
 
+        Dim newIterations As Integer
+        Dim newRelaxation As Double
+        Try
+            ' CInt rounds a fractional entry to an integer.
+            newIterations = CInt(TextBox2.Text)
+            newRelaxation = CDbl(TextBox3.Text)
+        Catch ex As InvalidCastException
+            MsgBox("Please enter numeric values for iterations and relaxation.", , "Note")
+            Exit Sub
+        Catch ex As OverflowException
+            MsgBox("Please enter numeric values for iterations and relaxation.", , "Note")
+            Exit Sub
+        End Try
+
         TPS(Cur_TPS).Name = TextBox1.Text
-        ' CInt rounds a fractional entry to an integer.
-        TPS(Cur_TPS).solverMaxIterations = CInt(TextBox2.Text)
-        TPS(Cur_TPS).solverRelaxation = CDbl(TextBox3.Text)
+        TPS(Cur_TPS).solverMaxIterations = newIterations
+        TPS(Cur_TPS).solverRelaxation = newRelaxation
 
         Me.Close()
 
