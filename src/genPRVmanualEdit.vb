@@ -225,7 +225,7 @@ Public Class genPRVmanualEdit
                 ' Lock points are renumbered from 1, so if only #2 is enabled, it is stored in
                 ' slot 1.
                 .nLockPoint = 0
-                If check00.Checked Then
+                If check00.Checked AndAlso list03.SelectedIndex >= 0 Then
                     .nLockPoint += 1
                     segment = list03.SelectedIndex + 1
                     ' The last list entry is the end of the last segment and is stored as segment
@@ -240,7 +240,7 @@ Public Class genPRVmanualEdit
                     If radio00.Checked Then .lockPointTypes(.nLockPoint) = "pressure"
                     If radio01.Checked Then .lockPointTypes(.nLockPoint) = "both"
                 End If
-                If check01.Checked Then
+                If check01.Checked AndAlso list04.SelectedIndex >= 0 Then
                     .nLockPoint += 1
                     segment = list04.SelectedIndex + 1
                     If segment = .nSeg + 1 Then
