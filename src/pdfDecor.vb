@@ -31,24 +31,24 @@ Public Class pdfDecor
         ' whichToDo must be "both", "top" or "bottom". Any other value leaves fullObjectForPDF
         ' empty.
         If whichToDo = "both" Or whichToDo = "top" Then
-            fullObjectForPDF += "BT /F1 10 Tf " & x0 & " " & yTop & " Td (" & textTopLeft & ")Tj ET " & endLine
-            fullObjectForPDF += "BT /F1 10 Tf " & x0TextRight & " " & yTop & " Td (" & textTopRight & ")Tj ET " & endLine
+            fullObjectForPDF += "BT /F1 10 Tf " & pdfNum(x0) & " " & pdfNum(yTop) & " Td (" & pdfString(textTopLeft) & ")Tj ET " & endLine
+            fullObjectForPDF += "BT /F1 10 Tf " & pdfNum(x0TextRight) & " " & pdfNum(yTop) & " Td (" & pdfString(textTopRight) & ")Tj ET " & endLine
         End If
         If whichToDo = "both" Or whichToDo = "bottom" Then
-            fullObjectForPDF += "BT /F1 10 Tf " & x0 & " " & yBottom & " Td (" & textBottomLeft & ")Tj ET " & endLine
-            fullObjectForPDF += "BT /F1 10 Tf " & x0TextBottomRight & " " & yBottom & " Td (" & textBottomRight & ")Tj ET " & endLine
+            fullObjectForPDF += "BT /F1 10 Tf " & pdfNum(x0) & " " & pdfNum(yBottom) & " Td (" & pdfString(textBottomLeft) & ")Tj ET " & endLine
+            fullObjectForPDF += "BT /F1 10 Tf " & pdfNum(x0TextBottomRight) & " " & pdfNum(yBottom) & " Td (" & pdfString(textBottomRight) & ")Tj ET " & endLine
         End If
 
         If whichToDo = "both" Or whichToDo = "top" Then
             ' The top rule sits 3 units below the header baseline and the bottom rule 10 units
             ' above the footer baseline. The Integer variable rounds the y value.
             Dim myY As Integer = yTop - 3.0
-            fullObjectForPDF += " q " & lineSpec & " " & x0 & " " & myY & " m " & x1 & " " & myY & " l S Q " & endLine
+            fullObjectForPDF += " q " & lineSpec & " " & pdfNum(x0) & " " & pdfNum(myY) & " m " & pdfNum(x1) & " " & pdfNum(myY) & " l S Q " & endLine
         End If
 
         If whichToDo = "both" Or whichToDo = "bottom" Then
             Dim myY As Integer = yBottom + 10.0
-            fullObjectForPDF += " q " & lineSpec & " " & x0 & " " & myY & " m " & x1 & " " & myY & " l S Q " & endLine
+            fullObjectForPDF += " q " & lineSpec & " " & pdfNum(x0) & " " & pdfNum(myY) & " m " & pdfNum(x1) & " " & pdfNum(myY) & " l S Q " & endLine
         End If
 
     End Sub

@@ -260,3 +260,18 @@ Public Sub print(ByVal UnitID As Integer)
     General.GlobalErrors.IOT(2, UnitID, OneChunk)
 End Sub
 End Class
+
+''' <summary>
+''' Numbers and text as a PDF content stream takes them: numbers with a decimal point whatever the
+''' culture, and "\", "(" and ")" escaped inside a string literal.
+''' </summary>
+Public Module pdfFormat
+Public Function pdfNum(ByVal v As Single) As String
+    Return v.ToString(Globalization.CultureInfo.InvariantCulture)
+End Function
+
+Public Function pdfString(ByVal s As String) As String
+    If s Is Nothing Then Return ""
+    Return s.Replace("\", "\\").Replace("(", "\(").Replace(")", "\)")
+End Function
+End Module
