@@ -253,8 +253,10 @@ Public Class pdfGraph
         Dim yTicText As String = CStr(Me.myCircle_location_DataCoord.coord(1))
         Dim xTicText As String = CStr(Me.myCircle_location_DataCoord.coord(0))
 
-        ' The keys are the bare numbers. Dictionary.Add throws if the same string is already a
+        ' The keys are the bare numbers; when both are equal, the x key gets a trailing space so
+        ' each label keeps its own entry. Dictionary.Add throws if the same string is already a
         ' key.
+        If xTicText = yTicText Then xTicText &= " "
         text.Add(yTicText, myCircle_V_text_PageCoord)
         text.Add(xTicText, myCircle_H_text_PageCoord)
 
@@ -315,7 +317,7 @@ Public Class pdfGraph
             Return res
         End If
 
-        Dim possibleTics() = {0.00001, 0.00002, 0.00005, 0.0001, 0.0002, 0.0005, 0.001, 0.002, 0.005, 0.1, 0.2, 0.5, 1.0, 2.0, 5.0, 10.0, 15.0, 20.0, 25.0, 30.0, 50.0, 60.0, 100.0, 200.0, 500.0, 1000.0, 2000.0, 5000.0, 10000.0}
+        Dim possibleTics() = {0.00001, 0.00002, 0.00005, 0.0001, 0.0002, 0.0005, 0.001, 0.002, 0.005, 0.01, 0.02, 0.05, 0.1, 0.2, 0.5, 1.0, 2.0, 5.0, 10.0, 15.0, 20.0, 25.0, 30.0, 50.0, 60.0, 100.0, 200.0, 500.0, 1000.0, 2000.0, 5000.0, 10000.0}
         Dim numTics As Integer
         For j = 0 To possibleTics.Count - 1
             Dim myTicSpacing As Single = CSng(possibleTics(j))
