@@ -573,7 +573,7 @@ Public Class pdfGraph
         For Each key In text.Keys
             Dim myKey As String = key.Replace("x-tic:", "")
             myKey = myKey.Replace("y-tic:", "")
-            Dim temp = CStr(text(key).coord(0)) & " " & CStr(text(key).coord(1))
+            Dim temp = pdfNum(text(key).coord(0)) & " " & pdfNum(text(key).coord(1))
             allTextForPDF += "BT /" & myFontKey & " 10 Tf " & temp & " Td (" & myKey & ")Tj ET " & endLine
         Next
         allTextForPDF += endLine
@@ -583,7 +583,7 @@ Public Class pdfGraph
         For Each key In text.Keys
             Dim myKey As String = key.Replace("x-tic:", "")
             myKey = myKey.Replace("y-tic:", "")
-            Dim temp = CStr(text(key).coord(0)) & " " & CStr(text(key).coord(1))
+            Dim temp = pdfNum(text(key).coord(0)) & " " & pdfNum(text(key).coord(1))
             fullObjectForPDF += "BT /" & myFontKey & " 10 Tf " & temp & " Td (" & myKey & ")Tj ET " & endLine
         Next
 
@@ -600,7 +600,7 @@ Public Class pdfGraph
             For jj = 0 To myPLine.Points.Count - 1
                 Dim tempPt As pdfPoint
                 tempPt = linesPG.Line(j).Points(jj)
-                allGraphicsForPDF += " " & CStr(tempPt.coord(0)) & " " & CStr(tempPt.coord(1))
+                allGraphicsForPDF += " " & pdfNum(tempPt.coord(0)) & " " & pdfNum(tempPt.coord(1))
                 If count = 0 Then
                     allGraphicsForPDF += " m "
                 Else

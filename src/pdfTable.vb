@@ -67,7 +67,7 @@ Public Sub addEntry(ByVal row As Integer, ByVal col As Integer, ByVal Text As St
     ' at 555.
     Dim y As Single = y0 - spacing * (row + 1)
     Dim retn As String = Chr(10)
-    allTextForPDF += "BT /F1 " + CStr(fontSize) + " Tf " + CStr(containerStart) + " " + CStr(y) + " Td (" + Text + ")Tj ET " + retn
+    allTextForPDF += "BT /F1 " + CStr(fontSize) + " Tf " + pdfNum(containerStart) + " " + pdfNum(y) + " Td (" + pdfString(Text) + ")Tj ET " + retn
     ' numRows keeps the largest row index seen, not a count.
     numRows = Math.Max(row, numRows)
 End Sub
@@ -84,7 +84,7 @@ Public Function CreateAllTableElements() As Integer 'this returns the new StartL
         Dim startYText As Single = y0 - spacing * 0.1
         Dim endYText As Single = y0
 
-        Dim titleFontAdjust As String = "BT /F2 " + CStr(fontSize) + " Tf " + CStr(startXText) + " " + CStr(startYText) + " Td (" + title + ")Tj ET " + retn
+        Dim titleFontAdjust As String = "BT /F2 " + CStr(fontSize) + " Tf " + pdfNum(startXText) + " " + pdfNum(startYText) + " Td (" + title + ")Tj ET " + retn
 
         ' With the defaults the rule lies 15*1.1 = 16.5 below y0, while the title baseline lies
         ' 1.5 below y0.
@@ -118,7 +118,7 @@ Public Function CreateAllTableElements() As Integer 'this returns the new StartL
         ' The first point emits "m" and the rest emit "l". Each line is wrapped in q/Q so its own
         ' color stays local.
         For j = 0 To lines.Line(i).Points.Count - 1
-            allLinesForPDF += " " + CStr(lines.Line(i).Points(j).coord(0)) + " " + CStr(lines.Line(i).Points(j).coord(1))
+            allLinesForPDF += " " + pdfNum(lines.Line(i).Points(j).coord(0)) + " " + pdfNum(lines.Line(i).Points(j).coord(1))
             If count = 0 Then
                 allLinesForPDF += " m"
             Else

@@ -29,7 +29,7 @@ Public Function CreateAllTextElements(ByRef StartLocation As Integer, ByVal page
     For i = 0 To textLines.Count - 1
         ' Lines stack downward from position, one spacing apart. The position is not taken from
         ' StartLocation.
-        fullObjectForPDF += "BT /" + font + " " + Str(fontSize) + " Tf " + CStr(position.coord(0)) + " " + CStr(position.coord(1) - spacing * i) + " Td (" + textLines(i) + ")Tj ET " + Retn
+        fullObjectForPDF += "BT /" + font + " " + Str(fontSize) + " Tf " + pdfNum(position.coord(0)) + " " + pdfNum(position.coord(1) - spacing * i) + " Td (" + pdfString(textLines(i)) + ")Tj ET " + Retn
     Next
     ' StartLocation is updated through ByRef and also returned. Example: 3 lines at size 12 lower
     ' it by 36 + 50 = 86.

@@ -453,7 +453,7 @@ Public Class PRDStrengthTests
         Assert.Contains("Valve G", report)
         Assert.Contains("Start-to-Discharge Press.", report)
         Assert.Contains("Strength Details - Advanced Model", report)
-        Assert.Contains("Ultimate Tensile Strength (UTS)", report)
+        Assert.Contains("Ultimate Tensile Strength \(UTS\)", report)
     End Sub
 
     <Fact>

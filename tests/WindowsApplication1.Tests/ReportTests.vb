@@ -204,7 +204,7 @@ Public Class ReportTests
             For Each shown In {"(PRV Data)", "(Default PRV Model)", "(Elbow Factor)",
                                "(TPS Details - Advanced Model)", "(Layer 1 (The innermost TPS layer))", "(Layer 2 (The outermost TPS layer))",
                                "(0.91/0.91)", "(0.91/0.5)", "(TPS Details - Thermal Conductivities (k(T)) by Layer)",
-                               "(Strength Details - Advanced Model)", "(  (1) Larson-Miller )", "(Stress(MPa))", "(Depleted)"}
+                               "(Strength Details - Advanced Model)", "(  \(1\) Larson-Miller )", "(Stress(MPa))", "(Depleted)"}
                 Assert.Contains(shown, pdf)
             Next
             Dim csv = WriteCsv()
