@@ -51,7 +51,7 @@ Public Class FileMenuTests
         Return file
     End Function
 
-    ' Job 1: at start, the shipped BELVANEX.ini is offered for copy into the user files folder
+    ' At start, the shipped BELVANEX.ini is offered for copy into the user files folder
     ' (Yes copies it from the install folder) and is read into TheUser; it holds no licence key.
     <Fact>
     Public Sub StartCopiesTheShippedIniAndReadsIt()
@@ -73,7 +73,7 @@ Public Class FileMenuTests
             End Sub)
     End Sub
 
-    ' Job 12: File > Open lists the file's analyses in the grid, loads its resources, names the
+    ' File > Open lists the file's analyses in the grid, loads its resources, names the
     ' file in the title, moves to its folder and locks it for this session.
     <Fact>
     Public Sub OpenShowsTheAnalysesAndLocksTheFile()
@@ -93,7 +93,7 @@ Public Class FileMenuTests
         Assert.True(System.IO.File.Exists(file & LockSuffix))
     End Sub
 
-    ' Job 14: File > Save writes the open file although this session locked it, and reopening it
+    ' File > Save writes the open file although this session locked it, and reopening it
     ' gives back the changed analysis and the same resources.
     <Fact>
     Public Sub SaveWritesTheOpenFileAndReopensTheSame()
@@ -119,7 +119,7 @@ Public Class FileMenuTests
         Assert.Equal(System.IO.File.ReadAllText(InstallDir & "/BELVANEX_Default.udb"), System.IO.File.ReadAllText(CurrentUnifiedDBFile))
     End Sub
 
-    ' Job 15: File > Save As writes the new file, moves the title, the current file, the working
+    ' File > Save As writes the new file, moves the title, the current file, the working
     ' folder and the lock to it, and unlocks the old one.
     <Fact>
     Public Sub SaveAsWritesTheNewFileAndMovesTheLock()
@@ -142,7 +142,7 @@ Public Class FileMenuTests
         Assert.Equal(newFolder, CurDir())
     End Sub
 
-    ' Job 13: File > Close (no prompt for a saved file) empties the analyses and resources and the
+    ' File > Close (no prompt for a saved file) empties the analyses and resources and the
     ' grid, unlocks the file, clears the title and the old summaries and switches the menus.
     <Fact>
     Public Sub CloseEmptiesTheGridAndUnlocks()
@@ -164,7 +164,7 @@ Public Class FileMenuTests
         Assert.True(main.OpenToolStripMenuItem.Enabled)
     End Sub
 
-    ' Job 22: File > Exit and closing the window run ShutDown, which ends the process; this covers
+    ' File > Exit and closing the window run ShutDown, which ends the process; this covers
     ' its steps before End: no prompt for an unchanged file, no temporary copy left behind, unlock.
     <Fact>
     Public Sub ExitStepsLeaveNoTemporaryFileAndUnlock()
@@ -174,7 +174,7 @@ Public Class FileMenuTests
         Assert.Equal({"BELVANEX_Default.udb"}, System.IO.Directory.GetFiles(CurDir()).Select(Function(f) System.IO.Path.GetFileName(f)).ToArray())
     End Sub
 
-    ' Job 28: Options > User Information: OK keeps the name, company and licence key entry in
+    ' Options > User Information: OK keeps the name, company and licence key entry in
     ' TheUser and in BELVANEX.ini, where the next start reads them.
     <Fact>
     Public Sub UserInformationIsWrittenToTheIni()
@@ -197,7 +197,7 @@ Public Class FileMenuTests
             End Sub)
     End Sub
 
-    ' Job 29: Options > Manage LOCK Files lists the lock files of the working folder with their
+    ' Options > Manage LOCK Files lists the lock files of the working folder with their
     ' owners and deletes the checked ones.
     <Fact>
     Public Sub ManageLockFilesListsAndDeletesTheChecked()

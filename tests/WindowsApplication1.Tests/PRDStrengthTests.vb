@@ -1,4 +1,4 @@
-' Jobs 26 and 27: the strength and PRD model managers and editors, the generalized path painter and
+' The strength and PRD model managers and editors, the generalized path painter and
 ' its windows, the .udb round trip, and an analysis run and report that use both models.
 Public Class PRDStrengthTests
 
@@ -71,7 +71,7 @@ Public Class PRDStrengthTests
         Return System.IO.File.ReadAllText(file, System.Text.Encoding.GetEncoding("ISO-8859-1"))
     End Function
 
-    ' ---- Job 27: Advanced PRD Models ---------------------------------------------------------
+    ' ---- Advanced PRD Models ---------------------------------------------------------
 
     <Fact>
     Public Sub PrdManagerNewCopyPasteDeleteAndCancelRestores()
@@ -245,7 +245,7 @@ Public Class PRDStrengthTests
         Assert.Equal(9999, up.PathDirection())
     End Sub
 
-    ' ---- Job 26: Advanced Strength Models -----------------------------------------------------
+    ' ---- Advanced Strength Models -----------------------------------------------------
 
     <Fact>
     Public Sub StrengthManagerNewCopyPasteDeleteAndCancelRestores()
