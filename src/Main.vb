@@ -7,7 +7,7 @@ Public Class Main
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         License.ShowDialog()
-        ' This is captured before the ChDir at 46, because BELVANEX_cpp_exe at 49 is built from it.
+        ' This is captured before the ChDir below, because BELVANEX_cpp_exe is built from it.
         ' Moving this line after the ChDir would point at the user files directory instead.
         InstallDir = CurDir()
 
@@ -977,7 +977,7 @@ Start:
             GlobalErrors.Close_File_WithUnitID(ourUnit)
             line = CurrentInputs.Name & vbTab & vbTab & vbTab & CStr(db2Time) & vbTab & vbTab & db2Ok & vbTab & CStr(db3Slow) & vbTab & CStr(db3Fast)
             With myTest
-                ' The values written at 837 are whatever AnalyzeConfidence leaves in these two
+                ' The values written below are whatever AnalyzeConfidence leaves in these two
                 ' variables.
                 .AnalyzeConfidence(db3Fast_nSteps, db3Fast_count)
             End With
@@ -1230,8 +1230,8 @@ Start:
                     TPS_Component(NumTPS_Component).TPS_RawMat_Name = preFix & "_" & TPS_Component(NumTPS_Component).TPS_RawMat_Name
                     Dim repeatedRawMat As Boolean
                     repeatedRawMat = False
-                    ' A raw material whose prefixed name already exists is discarded again at
-                    ' 1050. The component still refers to that name, so it resolves to the
+                    ' A raw material whose prefixed name already exists is discarded again
+                    ' below. The component still refers to that name, so it resolves to the
                     ' existing record. For example, importing the same file twice with prefix "A"
                     ' leaves one "A_" raw material, not two. Components and TPS entries are never
                     ' deduplicated this way.
