@@ -392,10 +392,10 @@ Public Class pdfGraph
         ' loop the tics run left of the y axis.
         For tic = 0 To myTicList(0).Count - 1 'do y axis separately from x axis - no scaling/sliding.
 
-            Dim yTic = myTicList(0)(tic)
-            Dim yTicP As New pdfPoint(yTic, minVal.coord(1))
+            Dim xTic = myTicList(0)(tic)
+            Dim xTicP As New pdfPoint(xTic, minVal.coord(1))
             Dim myTicDir As New pdfPoint(0.0F, ticLength)
-            Dim myTicPG = New pdfLine(Me.transformNO(yTicP), Me.transform(yTicP, myTicDir), axesColor, "")
+            Dim myTicPG = New pdfLine(Me.transformNO(xTicP), Me.transform(xTicP, myTicDir), axesColor, "")
             axes.AddLine(myTicPG, "", axesColor)
 
             'axes.addline could just refer to me.linesPG 
@@ -403,36 +403,36 @@ Public Class pdfGraph
             'This is still just 'data' so you can find the PF location of, say, the center of the circle. Then, when you are creating the axes, you are ready to add the circle shape as 'data'
 
             'next, put the labels for this increment
-            Dim myTextWidth As Integer = Len(CStr(yTic))
-            Dim textWidthPGCoord As Single = myTextWidth * averageFontWidthPG * 1.1
-            Dim yTicName As String = CStr(Int(yTic))
-
-            ' The prefix lets the same number appear on both axes; Assemble strips it. Int can
-            ' give two tics the same name, and the second one is skipped.
-            If Not text.ContainsKey("x-tic:" & yTicName) Then text.Add("x-tic:" & yTicName, Me.transform(New pdfPoint(yTic, minVal.coord(1)), New pdfPoint(textWidthPGCoord / 2.0F, ticLength + textHeightPG * 1.1)))
-
-        Next
-
-        For tic = 0 To myTicList(1).Count - 1
-            Dim xTic = myTicList(1)(tic)
-            Dim xTicP As New pdfPoint(minVal.coord(0), xTic)
-            Dim myTicDir As New pdfPoint(ticLength, 0.0F)
-            Dim myTicPG = New pdfLine(Me.transformNO(xTicP), Me.transform(xTicP, myTicDir), axesColor, "")
-            axes.AddLine(myTicPG, "", axesColor)
-
-
-            'next, put the labels for this increment
             Dim myTextWidth As Integer = Len(CStr(xTic))
             Dim textWidthPGCoord As Single = myTextWidth * averageFontWidthPG * 1.1
             Dim xTicName As String = CStr(Int(xTic))
 
+            ' The prefix lets the same number appear on both axes; Assemble strips it. Int can
+            ' give two tics the same name, and the second one is skipped.
+            If Not text.ContainsKey("x-tic:" & xTicName) Then text.Add("x-tic:" & xTicName, Me.transform(New pdfPoint(xTic, minVal.coord(1)), New pdfPoint(textWidthPGCoord / 2.0F, ticLength + textHeightPG * 1.1)))
+
+        Next
+
+        For tic = 0 To myTicList(1).Count - 1
+            Dim yTic = myTicList(1)(tic)
+            Dim yTicP As New pdfPoint(minVal.coord(0), yTic)
+            Dim myTicDir As New pdfPoint(ticLength, 0.0F)
+            Dim myTicPG = New pdfLine(Me.transformNO(yTicP), Me.transform(yTicP, myTicDir), axesColor, "")
+            axes.AddLine(myTicPG, "", axesColor)
+
+
+            'next, put the labels for this increment
+            Dim myTextWidth As Integer = Len(CStr(yTic))
+            Dim textWidthPGCoord As Single = myTextWidth * averageFontWidthPG * 1.1
+            Dim yTicName As String = CStr(Int(yTic))
+
             'small-scaled results keep their decimals
-            If maxVal.coord(1) < 10.1 Then xTicName = CStr(xTic)
-            If Not text.ContainsKey("y-tic:" & xTicName) Then
-                text.Add("y-tic:" & xTicName, Me.transform(New pdfPoint(minVal.coord(0), xTic), New pdfPoint(ticLength + yTicMaxWidth, textHeightPG / 2.0)))
+            If maxVal.coord(1) < 10.1 Then yTicName = CStr(yTic)
+            If Not text.ContainsKey("y-tic:" & yTicName) Then
+                text.Add("y-tic:" & yTicName, Me.transform(New pdfPoint(minVal.coord(0), yTic), New pdfPoint(ticLength + yTicMaxWidth, textHeightPG / 2.0)))
                 ' All y-tic labels start 5 units inside the left edge of the graph frame, whatever
                 ' their width.
-                text("y-tic:" & xTicName).coord(0) = Me.graphPosition.coord(0) + 5.0F
+                text("y-tic:" & yTicName).coord(0) = Me.graphPosition.coord(0) + 5.0F
             Else
                 Debug.Print("Note: Adding duplicate y-tic, probably for small-scaled results")
             End If
