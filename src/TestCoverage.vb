@@ -110,18 +110,18 @@ Public Class TestCoverage
         NumUntestedFeatures = 0
         NumUntestedCombos = 0
 
-        Dim Untested As Boolean
+        Dim Covered As Boolean
 
-        ' Untested becomes True when any test covers the feature, so a feature is counted only
+        ' Covered becomes True when any test covers the feature, so a feature is counted only
         ' when every test leaves it at zero.
         For i = 1 To NumFeatures
-            Untested = False
+            Covered = False
             For c = 1 To NumTests
                 If TestMatrix(i, c) > 0 Then
-                    Untested = True
+                    Covered = True
                 End If
             Next c
-            If Untested = False Then
+            If Covered = False Then
                 NumUntestedFeatures = NumUntestedFeatures + 1
             End If
         Next i
@@ -130,13 +130,13 @@ Public Class TestCoverage
             ' Starting j at i counts each pair once and includes each feature paired with itself.
             ' Three features give 6 pairs, and untested features are counted here as well.
             For j = i To NumFeatures
-                Untested = False
+                Covered = False
                 For c = 1 To NumTests
                     If (TestMatrix(i, c) > 0 And TestMatrix(j, c) > 0) Then
-                        Untested = True
+                        Covered = True
                     End If
                 Next c
-                If Untested = False Then
+                If Covered = False Then
                     NumUntestedCombos = NumUntestedCombos + 1
                 End If
             Next j
