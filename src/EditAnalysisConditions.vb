@@ -172,10 +172,10 @@ Public Class EditAnalysisConditions
 
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        Dim Done As Boolean
-        BELVANEX_Advisor.BackColor = VaryButtonColor(timerCount, numberTimerCycles, Done)
-        ' The timer keeps ticking only while VaryButtonColor returns Done as True.
-        Timer1.Enabled = Done
+        Dim KeepTimerEnabled As Boolean
+        BELVANEX_Advisor.BackColor = VaryButtonColor(timerCount, numberTimerCycles, KeepTimerEnabled)
+        ' The timer keeps ticking only while VaryButtonColor returns KeepTimerEnabled as True.
+        Timer1.Enabled = KeepTimerEnabled
     End Sub
 
 End Class
