@@ -925,13 +925,13 @@ Start:
         'A quick way to see if a major change has left things not working.
 
 
-        Dim db2Time As Double
-        Dim db2Ok As String
+        Dim FinalTime As Double
+        Dim Result As String
         Dim db3Slow As Double
         Dim db3Fast As Double
 
-        Dim db3Fast_nSteps As Integer
-        Dim db3Fast_count As Integer
+        Dim NumUntestedFeatures As Integer
+        Dim NumUntestedCombos As Integer
         Dim myTest As New TestCoverage
 
         ' Old output files are removed before the loop, so the renames below only move files
@@ -970,19 +970,19 @@ Start:
             ' numbers. CDbl throws on a line that is not numeric.
             ourUnit = GlobalErrors.Open_File_GetUnitID("cpp_FinalLog", 1, "Main Window", "Unable to open cpp_FinalLog file.", "Ensure you have access permission to the directory and that no one else is using that file.")
             If ourUnit = 0 Then Exit Sub
-            db2Time = CDbl(LineInput(ourUnit))
-            db2Ok = LineInput(ourUnit)
+            FinalTime = CDbl(LineInput(ourUnit))
+            Result = LineInput(ourUnit)
             db3Slow = CDbl(LineInput(ourUnit))
             db3Fast = CDbl(LineInput(ourUnit))
             GlobalErrors.Close_File_WithUnitID(ourUnit)
-            line = CurrentInputs.Name & vbTab & vbTab & vbTab & CStr(db2Time) & vbTab & vbTab & db2Ok & vbTab & CStr(db3Slow) & vbTab & CStr(db3Fast)
+            line = CurrentInputs.Name & vbTab & vbTab & vbTab & CStr(FinalTime) & vbTab & vbTab & Result & vbTab & CStr(db3Slow) & vbTab & CStr(db3Fast)
             With myTest
                 ' The values written below are whatever AnalyzeConfidence leaves in these two
                 ' variables.
-                .AnalyzeConfidence(db3Fast_nSteps, db3Fast_count)
+                .AnalyzeConfidence(NumUntestedFeatures, NumUntestedCombos)
             End With
 
-            line = line & vbTab & Str(db3Fast_nSteps) & vbTab & Str(db3Fast_count)
+            line = line & vbTab & Str(NumUntestedFeatures) & vbTab & Str(NumUntestedCombos)
             GlobalErrors.IOT(2, runUnit, line)
         Next i
         GlobalErrors.Close_File_WithUnitID(runUnit)
