@@ -143,13 +143,13 @@ Finish:
 
         ' List row 0 maps to Strength(1), so CurStrength is 1-based; with no row selected
         ' SelectedIndex is -1, giving 0, which Delete treats as "nothing chosen".
-        General.CurStrength = CInt(List1.SelectedIndex) + 1
+        General.CurStrength = List1.SelectedIndex + 1
 
     End Sub
 
     Private Sub List1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List1.DoubleClick
 
-        General.CurStrength = CInt(List1.SelectedIndex) + 1
+        General.CurStrength = List1.SelectedIndex + 1
         If General.CurStrength = 0 Then Exit Sub
 
         StrengthModel_Edit.ShowDialog()

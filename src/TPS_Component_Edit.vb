@@ -621,7 +621,7 @@ Public Class TPS_Component_Edit
         Dim uc As Char = e.KeyChar
         Dim KeyCharEnter As Char = Chr(13)
 
-        If CInt(Asc(uc)) = CInt(Asc(KeyCharEnter)) Then
+        If uc = KeyCharEnter Then
             Text_Coverage.Enabled = False
             segmentLockedInWithClick = False
             UpdateDisplay()

@@ -85,7 +85,7 @@ Public Class genPRVmanualEdit
                 For i = 0 To tmpPath.nSeg
                     ' The pressures are compared as Single within 0.001 so a small rounding
                     ' difference still finds the stored lock point.
-                    If Math.Abs(CSng(tmpPath.getLockPressure(1)) - CSng(.list03.Items.Item(i))) < 0.001 Then .list03.SelectedIndex = i
+                    If Math.Abs(tmpPath.getLockPressure(1) - CSng(.list03.Items.Item(i))) < 0.001 Then .list03.SelectedIndex = i
                 Next
                 If tmpPath.lockPointTypes(1) = "pressure" Then .radio00.Checked = True
                 If tmpPath.lockPointTypes(1) = "both" Then .radio01.Checked = True
@@ -93,7 +93,7 @@ Public Class genPRVmanualEdit
             If tmpPath.nLockPoint = 2 Then
                 .check01.Checked = True
                 For i = 0 To tmpPath.nSeg
-                    If Math.Abs(CSng(tmpPath.getLockPressure(2)) - CSng(.list04.Items.Item(i))) < 0.001 Then .list04.SelectedIndex = i
+                    If Math.Abs(tmpPath.getLockPressure(2) - CSng(.list04.Items.Item(i))) < 0.001 Then .list04.SelectedIndex = i
                 Next
                 If tmpPath.lockPointTypes(2) = "pressure" Then .radio02.Checked = True
                 If tmpPath.lockPointTypes(2) = "both" Then .radio03.Checked = True
