@@ -41,26 +41,26 @@ Public Class TPS_ComponentClass
 
     Sub TPS_Component_input(ByVal UnitID As Integer)
         Dim j As Integer
-        Dim xcar As String
+        Dim InputKeyWord As String
 
         Changed = False
         While 1 = 1 'Loop until ending conditions
             If EOF(UnitID) Then GlobalErrors.AddError("TPS_Component_Input", "Unexpected end-of-file reached when reading an Advanced TPS Component/Layer.") : Exit While
-            xcar = LineInput(UnitID)
+            InputKeyWord = LineInput(UnitID)
             ' Each tag is followed by its value on the next line. A value that cannot convert to
             ' Single raises here and stops the read. Unknown lines, such as the banner written on
             ' output, are skipped.
             Try
-                If xcar = "$Component_Name" Then Name = LineInput(UnitID)
-                If xcar = "$Component_RawMat_Name" Then TPS_RawMat_Name = LineInput(UnitID)
-                If xcar = "$Width" Then Width = LineInput(UnitID)
-                If xcar = "$eps_L" Then eps_L = LineInput(UnitID)
-                If xcar = "$eps_R" Then eps_R = LineInput(UnitID)
+                If InputKeyWord = "$Component_Name" Then Name = LineInput(UnitID)
+                If InputKeyWord = "$Component_RawMat_Name" Then TPS_RawMat_Name = LineInput(UnitID)
+                If InputKeyWord = "$Width" Then Width = LineInput(UnitID)
+                If InputKeyWord = "$eps_L" Then eps_L = LineInput(UnitID)
+                If InputKeyWord = "$eps_R" Then eps_R = LineInput(UnitID)
             Catch
                 GlobalErrors.AddError("TPS_Component_Input", "Error encountered when reading scalar information for an Advanced TPS Component/Layer")
                 Exit While
             End Try
-            If xcar = "$Coverage" Then
+            If InputKeyWord = "$Coverage" Then
                 Try
                     NumCoverage = LineInput(UnitID)
                     ' Preserve keeps EndAngle(0) from the constructor, which GetCoverage uses as
@@ -76,7 +76,7 @@ Public Class TPS_ComponentClass
                     Exit While
                 End Try
             End If
-            If xcar = "$End_Component" Then Exit While
+            If InputKeyWord = "$End_Component" Then Exit While
         End While
     End Sub
 

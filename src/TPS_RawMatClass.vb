@@ -117,7 +117,7 @@ Public Class TPS_RawMatClass
     Public Sub TPS_RawMat_input(ByVal UnitID As Integer)
         'This subroutine reads data from a file associated
         'with unitid into a TPS raw material class
-        Dim Position As String
+        Dim InputKeyWord As String
         Dim i As Integer
         num = 0 'use this so it knows how many numbers there are!
         ReDim k_vs_T(0)
@@ -130,13 +130,13 @@ Public Class TPS_RawMatClass
 
                 Exit Do
             Else
-                Position = LineInput(UnitID)
+                InputKeyWord = LineInput(UnitID)
             End If
             Try
-                If Position = "$RawMat_Name" Then
+                If InputKeyWord = "$RawMat_Name" Then
                     Name = LineInput(UnitID)
                 End If
-                If Position = "$RawMat_RGB" Then
+                If InputKeyWord = "$RawMat_RGB" Then
                     RGB(1) = LineInput(UnitID)
                     RGB(2) = LineInput(UnitID)
                     RGB(3) = LineInput(UnitID)
@@ -148,7 +148,7 @@ Public Class TPS_RawMatClass
                 Exit Do
             End Try
 
-            If Position = "$DataTable" Then
+            If InputKeyWord = "$DataTable" Then
                 Try
                     ' Each $DataTable opens a new slot.
                     num = num + 1
@@ -167,7 +167,7 @@ Public Class TPS_RawMatClass
 
             End If
 
-            If Position = "$TSwitch" Then
+            If InputKeyWord = "$TSwitch" Then
                 Try
                     ' A switch temperature goes to the most recent table, so in the file it must
                     ' follow its $DataTable. One that comes before any table lands in index 0.
@@ -179,7 +179,7 @@ Public Class TPS_RawMatClass
                     Exit Do
                 End Try
             End If
-            If Position = "$End_RawMat" Then
+            If InputKeyWord = "$End_RawMat" Then
                 Exit Do
             End If
 
