@@ -159,8 +159,6 @@ Public Class LadingData
         Dim i As Integer
 
         With Form
-            Dim I1_High2 As Boolean
-            I1_High2 = .Option1.Checked
             Dim Is2Lading As Boolean
             Is2Lading = .Option2.Checked
             Dim IsMixture(9) As Boolean
@@ -558,7 +556,7 @@ L0:  'An error writing lading data
     End Sub
     Public Sub IO_to_TS_CommandDriven(ByVal ioval As Integer, ByVal UnitID As Integer)
         Dim TypeCode As Integer
-        Dim Dummy As String
+        Dim InputKeyWord As String
         If ioval = 1 Then
 L0:
             'Cannot use IOT here, since file is open and read-only at this stage
@@ -566,28 +564,28 @@ L0:
                 GlobalErrors.AddError("IO_To_TS_CommandDriven", "Unexpected end-of-file reached when reading a Lading.")
                 Exit Sub
             End If
-            Dummy = LineInput(UnitID)
+            InputKeyWord = LineInput(UnitID)
             ' Each value line is converted implicitly to the field's type. A line that cannot be
             ' converted throws, the error is recorded, and reading stops there.
             Try
-                If Dummy = "$Name" Then Name = LineInput(UnitID)
-                If Dummy = "$MolecularWeight_1" Then MolecularWeight_1 = LineInput(UnitID)
-                If Dummy = "$MolecularWeight_2" Then MolecularWeight_2 = LineInput(UnitID)
-                If Dummy = "$BulkModulus" Then BulkModulus = LineInput(UnitID)
-                If Dummy = "$TypeCode" Then TypeCode = LineInput(UnitID)
-                If Dummy = "$HasCriticalTemperature" Then HasCriticalTemperature = LineInput(UnitID)
-                If Dummy = "$CriticalTemperature" Then CriticalTemperature = LineInput(UnitID)
+                If InputKeyWord = "$Name" Then Name = LineInput(UnitID)
+                If InputKeyWord = "$MolecularWeight_1" Then MolecularWeight_1 = LineInput(UnitID)
+                If InputKeyWord = "$MolecularWeight_2" Then MolecularWeight_2 = LineInput(UnitID)
+                If InputKeyWord = "$BulkModulus" Then BulkModulus = LineInput(UnitID)
+                If InputKeyWord = "$TypeCode" Then TypeCode = LineInput(UnitID)
+                If InputKeyWord = "$HasCriticalTemperature" Then HasCriticalTemperature = LineInput(UnitID)
+                If InputKeyWord = "$CriticalTemperature" Then CriticalTemperature = LineInput(UnitID)
                 ' NumProp sets how many tables the $LoCProp and $HiCProp blocks read, so $NumProp
                 ' has to come before them in the file. If it is missing, the count stays at the
                 ' value the constructor set (9). The writer always puts $NumProp first.
-                If Dummy = "$NumProp" Then NumProp = LineInput(UnitID)
-                If Dummy = "$IsMultiSpecies" Then IsMultiSpecies = LineInput(UnitID)
-                If Dummy = "$PressureLaw" Then PressureLaw = LineInput(UnitID)
+                If InputKeyWord = "$NumProp" Then NumProp = LineInput(UnitID)
+                If InputKeyWord = "$IsMultiSpecies" Then IsMultiSpecies = LineInput(UnitID)
+                If InputKeyWord = "$PressureLaw" Then PressureLaw = LineInput(UnitID)
             Catch
                 GlobalErrors.AddError("IO_To_TS_CommandDriven", "Error reading scalar lading data.")
                 Exit Sub
             End Try
-            If Dummy = "$SpeciesInfo" Then
+            If InputKeyWord = "$SpeciesInfo" Then
                 Try
                     nSpecies = LineInput(UnitID)
                 Catch
@@ -612,7 +610,7 @@ L0:
                     End If
                 Next
             End If
-            If Dummy = "$Concentration" Then
+            If InputKeyWord = "$Concentration" Then
                 Try
                     ' Reads NumConcentration, then that many Low-C values, then that many Hi-C
                     ' values. With the default of 5, indices 6-9 are neither written nor read and
@@ -629,7 +627,7 @@ L0:
                     Exit Sub
                 End Try
             End If
-            If Dummy = "$LoCProp" Then
+            If InputKeyWord = "$LoCProp" Then
                 ' Each table reads its own lines through Prop_IOT, and reading stops at the first
                 ' table that reports an error.
                 For i = 1 To NumProp
@@ -641,7 +639,7 @@ L0:
                     End If
                 Next
             End If
-            If Dummy = "$HiCProp" Then
+            If InputKeyWord = "$HiCProp" Then
                 For i = 1 To NumProp
                     HiCProp(i).Prop_IOT(ioval, UnitID)
                     If GlobalErrors.HasError() = True Then
@@ -655,7 +653,7 @@ L0:
             ' Keywords may come in any order, and lines that match no keyword, such as the blank
             ' separators, are skipped. If $end is missing, the loop runs until the EOF check adds
             ' an error.
-            If Dummy <> "$end" Then GoTo L0
+            If InputKeyWord <> "$end" Then GoTo L0
 
             ' TypeCode is applied only after $end is reached. An early exit leaves Substance and
             ' the default flags as they were. If $TypeCode is absent, it stays 0 and the lading
