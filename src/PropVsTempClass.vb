@@ -33,7 +33,7 @@ Public Class PropVsTempClass
 
     Function MakePDFline()
         Dim I As Integer
-        Dim TDiff As Double
+        Dim Temperature As Double
         DataAsPDFline = New pdfLine
         DataAsPDFline.xLabel = AbsissaName & " (" & AbsissaUnits & ")"
         DataAsPDFline.yLabel = Symbol & " (" & Units & ")"
@@ -48,9 +48,9 @@ Public Class PropVsTempClass
             Next I
         Else
             'polynomial case
-            For TDiff = Tmin To Tmax Step If(Tmax = Tmin, 1, (Tmax - Tmin) / 100)
-                DataAsPDFline.AddPoint(TDiff, Poly_c0 + Poly_c1 * TDiff + Poly_c2 * TDiff * TDiff)
-            Next TDiff
+            For Temperature = Tmin To Tmax Step If(Tmax = Tmin, 1, (Tmax - Tmin) / 100)
+                DataAsPDFline.AddPoint(Temperature, Poly_c0 + Poly_c1 * Temperature + Poly_c2 * Temperature * Temperature)
+            Next Temperature
         End If
     End Function
 
