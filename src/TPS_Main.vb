@@ -494,19 +494,19 @@ Public Class TPS_Main
         Cur_TPSComp = GetLayerFromGraphic(r)
 
         If Cur_TPSComp > 0 Then
-            Dim compName As String
+            Dim rawMatName As String
             If TPS(Cur_TPS).LIBRARY_or_LIST = "LIBRARY" Then
                 Dim tmpName As String = TPS(Cur_TPS).ACCESS_Component_Name(2, "", Cur_TPSComp)
                 Dim compID As Integer = GetTPS_ComponentID(tmpName)
-                compName = TPS_Component(compID).TPS_RawMat_Name
+                rawMatName = TPS_Component(compID).TPS_RawMat_Name
             Else
-                compName = TPS(Cur_TPS).Components(Cur_TPSComp - 1).TPS_RawMat_Name
+                rawMatName = TPS(Cur_TPS).Components(Cur_TPSComp - 1).TPS_RawMat_Name
             End If
 
             Dim tmpLocation As New Point
             tmpLocation.X = CInt(PictureBox1.Width * 0.5)
             tmpLocation.Y = CInt(PictureBox1.Height * 0.1)
-            myGraphics.DrawString(" Material: " + compName, New Font("Courier", 8), New SolidBrush(Color.Black), tmpLocation)
+            myGraphics.DrawString(" Material: " + rawMatName, New Font("Courier", 8), New SolidBrush(Color.Black), tmpLocation)
         End If
 
 
@@ -893,8 +893,8 @@ Public Class TPS_Main
         Dim unassignedComponent As String
         Dim tmpError As String
         Dim comp As Integer
-        Dim CR As String = vbLf
-        Dim CR2 As String = CR + CR
+        Dim LF As String = vbLf
+        Dim LF2 As String = LF + LF
         For tpsIndex = 1 To NumTPS
             If TPS(tpsIndex).LIBRARY_or_LIST = "LIBRARY" Then
                 ' For LIBRARY setups, every named component must exist in TPS_Component and every
@@ -916,13 +916,13 @@ Public Class TPS_Main
                     If DisplayWarning = True Then
                         If GetTPS_RawMatID(TPS(tpsIndex).Components(comp - 1).TPS_RawMat_Name) = 0 Then
                             tmpError = ""
-                            tmpError = tmpError + "WARNING" + CR2
+                            tmpError = tmpError + "WARNING" + LF2
                             tmpError = tmpError + "In the TPS setup named " + TPS(tpsIndex).Name + ", the component/layer named " + TPS(tpsIndex).Components(comp - 1).Name + " "
                             tmpError = tmpError + "refers to a material named " + TPS(tpsIndex).Components(comp - 1).TPS_RawMat_Name + ", "
                             tmpError = tmpError + "which is not in the database (for instance, if you deleted it).  You should fix "
                             tmpError = tmpError + "this before trying to run any models using that TPS setup. Multiple TPS setups "
-                            tmpError = tmpError + "might use that same material, and so this message may repeat multiple times. " + CR2
-                            tmpError = tmpError + "Skip continued messages like this, just for now?" + CR2
+                            tmpError = tmpError + "might use that same material, and so this message may repeat multiple times. " + LF2
+                            tmpError = tmpError + "Skip continued messages like this, just for now?" + LF2
                             Dim msgResult As MsgBoxResult = MsgBox(tmpError, MsgBoxStyle.YesNo, "Warning/Query")
                             If msgResult = MsgBoxResult.Yes Then DisplayWarning = False
                         End If

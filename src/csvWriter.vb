@@ -19,7 +19,7 @@ Public Class csvWriter
 
         ' Spaces around the comma mean every field after the first starts with a space.
         Dim delim As String = " , "
-        Dim txt As String = vbLf
+        Dim LF As String = vbLf
         With ExtractorReporter
 
             Dim S As String = ""
@@ -36,7 +36,7 @@ Public Class csvWriter
             If (.myLarsonMiller) Then
                 S = S & delim & "Fraction Life Depleted"
             End If
-            S = S & txt
+            S = S & LF
             GlobalErrors.IOT(numIO_Files.write_sequential_file, unitID, S)
 
             ' The row count comes from LadingTemperature; every other series is read at the same

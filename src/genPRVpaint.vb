@@ -1256,7 +1256,7 @@ Public Class genPRVpaint
         Dim BoldFont As Font
         Dim RegularFont As Font
         Dim selectedDirection As Integer
-        Dim tt As String
+        Dim LF As String
 
         'Based on what is the current array Path(), update the table to reflect those data:
         Grid1.RowCount = Paths(PathID).nSeg + 2 'nSeg + 1 points, then the grid's new row
@@ -1313,7 +1313,7 @@ Public Class genPRVpaint
         'Initialize path data on right hand side
         labelTerm02.Text = "(none)"
         labelIsTemplate.Visible = Paths(PathID).IsATemplate
-        tt = vbLf 'linefeed character
+        LF = vbLf 'linefeed character
 
         'If it is a template then update path data on right hand side:
         If Paths(PathID).IsATemplate Then
@@ -1335,8 +1335,8 @@ Public Class genPRVpaint
             labelLock_02.Text = ""
             With Paths(PathID)
                 For i = 1 To .nLockPoint
-                    labelLock_02.Text = labelLock_02.Text & "(" & i & ") " & .getLockPressure(i) & " psig " & tt & _
-                        "    lock type: " & .lockPointTypes(i) & tt
+                    labelLock_02.Text = labelLock_02.Text & "(" & i & ") " & .getLockPressure(i) & " psig " & LF & _
+                        "    lock type: " & .lockPointTypes(i) & LF
                 Next i
             End With
         End If

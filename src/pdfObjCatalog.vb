@@ -8,11 +8,11 @@ Public Class pdfObjCatalog
     End Sub
 
     Public Sub print(ByVal UnitID As Integer)
-        Dim crlf As String = vbLf
+        Dim Retn As String = vbLf
         Dim s As String = ""
         ' Writes the ID before the data and closes with endobj, each line ended by LF only.
-        s = s & ID & " " & data & crlf
-        s = s & "endobj" & crlf
+        s = s & ID & " " & data & Retn
+        s = s & "endobj" & Retn
         GlobalErrors.IOT(2, UnitID, s)
     End Sub
 End Class
