@@ -92,15 +92,15 @@ Public Class EditInsulationForm
         ' only if at least one matches.
         If IncomingInsName <> NameTextBox.Text Then
             Dim ReportForm As New ChangeInsName
-            Dim NumChanged As Boolean = False
+            Dim AnyRunUsesOldName As Boolean = False
             ReportForm.ReceiveNewName(NameTextBox.Text)
             For i = 1 To NumDatabase
                 If RunDatabase(i).InsulationName = IncomingInsName Then
-                    NumChanged = True
+                    AnyRunUsesOldName = True
                     ReportForm.AddToList(RunDatabase(i).Name)
                 End If
             Next i
-            If NumChanged Then
+            If AnyRunUsesOldName Then
                 ReportForm.ShowDialog()
             End If
         End If

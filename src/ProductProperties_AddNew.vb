@@ -298,17 +298,17 @@ Public Class ProductProperties_AddNew
         ' is shown only if at least one matches.
         If IncomingLadName <> Text1.Text Then
             Dim ReportForm As ChangeLadName
-            Dim NumChanged As Boolean
+            Dim AnyRunUsesOldName As Boolean
             ReportForm = New ChangeLadName
             ReportForm.ReceiveNewName(Text1.Text)
-            NumChanged = False
+            AnyRunUsesOldName = False
             For i = 1 To NumDatabase
                 If RunDatabase(i).LadingName = IncomingLadName Then
-                    NumChanged = True
+                    AnyRunUsesOldName = True
                     ReportForm.AddToList(RunDatabase(i).Name)
                 End If
             Next i
-            If NumChanged Then
+            If AnyRunUsesOldName Then
                 ReportForm.ShowDialog()
             End If
             ReportForm.Dispose()

@@ -41,13 +41,13 @@ Module ShutdownAndErrors
         Dim IsDifferent As Boolean = False
         ' With no saved file there is nothing to compare, so no prompt appears.
         If (My.Computer.FileSystem.FileExists(CurrentUnifiedDBFile)) Then
-            Dim SaveFileName As StreamReader = New StreamReader(tmpfn)
-            Dim SavedFileName As StreamReader = New StreamReader(CurrentUnifiedDBFile)
-            Dim tmpfnTXT As String = SaveFileName.ReadToEnd
-            Dim tmpkTXT As String = SavedFileName.ReadToEnd
+            Dim tmpReader As StreamReader = New StreamReader(tmpfn)
+            Dim savedReader As StreamReader = New StreamReader(CurrentUnifiedDBFile)
+            Dim tmpfnTXT As String = tmpReader.ReadToEnd
+            Dim tmpkTXT As String = savedReader.ReadToEnd
 
-            SaveFileName.Close()
-            SavedFileName.Close()
+            tmpReader.Close()
+            savedReader.Close()
 
             ' The two texts are split on different characters, and stray CR or LF is then stripped
             ' per line. For "a" CR LF "b", LF gives "a" CR and "b", while CR gives "a" and LF "b".

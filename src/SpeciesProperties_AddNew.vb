@@ -82,8 +82,8 @@ Public Class SpeciesProperties_AddNew
     End Sub
     Private Sub VaporPressure_Click(sender As Object, e As EventArgs) Handles VaporPressure.Click
         Dim Dialog As New ProductProperties_ThermalAdvanced
-        Dim ZProp As PropVsTempClass = MySpecies.VaporPressure
-        Dialog.ReceiveProp(ZProp)
+        Dim VaporPressureProp As PropVsTempClass = MySpecies.VaporPressure
+        Dialog.ReceiveProp(VaporPressureProp)
         Dialog.ShowDialog()
         'Cannot copefrom here - pointer to VP for species is passed, and thus
         'modified directly by the dialog box. Copyfrom would change the object pointed
