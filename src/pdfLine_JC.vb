@@ -41,20 +41,20 @@ End Sub
 ''' </summary>
 Public Sub FindMinMax(ByRef MinVal As pdfPoint, ByRef MaxVal As pdfPoint)
         'Min and Max have the form (minX, minY) and (maxX, maxY)
-    Dim curPtX As Single = MinVal.coord(0)
-    Dim curPtY As Single = MinVal.coord(1)
+    Dim curMinX As Single = MinVal.coord(0)
+    Dim curMinY As Single = MinVal.coord(1)
     Dim curMaxX As Single = MaxVal.coord(0)
     Dim curMaxY As Single = MaxVal.coord(1)
     For Each myPoint As pdfPoint In Points
-        curPtX = Math.Min(curPtX, myPoint.coord(0))
-            curPtY = Math.Min(curPtY, myPoint.coord(1))
+        curMinX = Math.Min(curMinX, myPoint.coord(0))
+            curMinY = Math.Min(curMinY, myPoint.coord(1))
         curMaxX = Math.Max(curMaxX, myPoint.coord(0))
         curMaxY = Math.Max(curMaxY, myPoint.coord(1))
     Next
     ' This writes into the caller's own pdfPoint objects, so any other holder of those objects
     ' sees the new bounds.
-    MinVal.coord(0) = curPtX
-    MinVal.coord(1) = curPtY
+    MinVal.coord(0) = curMinX
+    MinVal.coord(1) = curMinY
     MaxVal.coord(0) = curMaxX
     MaxVal.coord(1) = curMaxY
 End Sub
@@ -89,20 +89,20 @@ Public Sub FindMinMax(ByRef MinVal As pdfPoint, ByRef MaxVal As pdfPoint)
 End Sub
 
 Public Sub AddLine(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal _Label As String, ByVal _color As String)
-    Dim NewPt As pdfLine = New pdfLine(x1, y1, x2, y2, _color, _Label)
-        Line.Add(NewPt)
+    Dim NewLine As pdfLine = New pdfLine(x1, y1, x2, y2, _color, _Label)
+        Line.Add(NewLine)
         ' The other overloads add "" here so that Label stays index-aligned with Line; the real
         ' label lives on the line itself.
         Label.Add("")
     End Sub
 
     Public Sub AddLine(ByVal pt1 As pdfPoint, ByVal pt2 As pdfPoint, ByVal _Label As String, ByVal _color As String)
-        Dim NewPt As New pdfLine
-        NewPt.AddPoint(pt1)
-        NewPt.AddPoint(pt2)
-        NewPt.myColor = _color
-        NewPt.myLabel = _Label
-        Line.Add(NewPt)
+        Dim NewLine As New pdfLine
+        NewLine.AddPoint(pt1)
+        NewLine.AddPoint(pt2)
+        NewLine.myColor = _color
+        NewLine.myLabel = _Label
+        Line.Add(NewLine)
         Label.Add("")
     End Sub
 End Class

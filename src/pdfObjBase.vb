@@ -144,12 +144,12 @@ End Sub
 ''' </summary>
 Public Sub print(ByVal UnitID As Integer)
     Dim Retn As String = Chr(10)
-    Dim contentsAway As String = "["
+    Dim ContentsList As String = "["
     For i = 0 To streamList.Count - 1
-contentsAway += streamList(i) + " 0 R"
-        If i < streamList.Count - 1 Then contentsAway += " "
+ContentsList += streamList(i) + " 0 R"
+        If i < streamList.Count - 1 Then ContentsList += " "
     Next
-    contentsAway += " ]"
+    ContentsList += " ]"
     Dim OneChunk As String = Retn
     OneChunk += "% -----------------------------------pageKid object (" + name + ")" + Retn
     OneChunk += CStr(ID) + "  0 obj" + Retn
@@ -160,7 +160,7 @@ contentsAway += streamList(i) + " 0 R"
     OneChunk += "/Parent " + CStr(parentID) + " 0 R" + Retn
     OneChunk += "/Resources " + CStr(resourceID) + " 0 R" + Retn
     OneChunk += "/MediaBox [0 0 " + MediaBox + "]" + Retn
-    OneChunk += "/Contents " + contentsAway + Retn
+    OneChunk += "/Contents " + ContentsList + Retn
     OneChunk += ">>" + Retn
     OneChunk += "endobj" + Retn
     OneChunk += "% -------------------------------------------------" + Retn

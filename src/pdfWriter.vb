@@ -620,12 +620,12 @@ Public Class pdfWriter
                 countThisPagesPlots += 1
                 p1 = myGrid.graphPosition(countThisPagesPlots)
                 myGraph.Add(New pdfGraph(currentPage, "", p1, gSize, "Temperature (deg-F)", "k (BTU/hr deg-F ft)"))
-                Dim thisTPS_ID As Integer = GetTPS_RawMatID(myTPSData.Components(i).TPS_RawMat_Name)
-                Dim num As Integer = TPS_RawMat(thisTPS_ID).num
+                Dim rawMatID As Integer = GetTPS_RawMatID(myTPSData.Components(i).TPS_RawMat_Name)
+                Dim num As Integer = TPS_RawMat(rawMatID).num
                 ' num curves per material, each taking myColors(mult - 1), so num can be at most
                 ' 9.
                 For mult = 1 To num
-                    Dim myline As pdfLine = TPS_RawMat(thisTPS_ID).kAsPDFlines.Line(mult - 1)
+                    Dim myline As pdfLine = TPS_RawMat(rawMatID).kAsPDFlines.Line(mult - 1)
                     myline.myColor = myColors(mult - 1)
                     myGraph(plotID).AddData(myline, myReport.myTPS.Components(i).TPS_RawMat_Name & " (activated at " & myline.myLabel & " (deg-F))", myColors(0))
                 Next
