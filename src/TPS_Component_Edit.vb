@@ -121,10 +121,10 @@ Public Class TPS_Component_Edit
             Label_Theta.Text = CStr(angle_graphics2afftac(Theta)) & " degrees"
         End If
 
-        Dim greenPen As New Pen(Color.Maroon)
-        greenPen.Width = 2
-        myGraphics.DrawArc(greenPen, arcRect, -90, 180)
-        greenPen.Dispose()
+        Dim ringPen As New Pen(Color.Maroon)
+        ringPen.Width = 2
+        myGraphics.DrawArc(ringPen, arcRect, -90, 180)
+        ringPen.Dispose()
 
         Dim bluePen As New Pen(Color.Navy)
         Dim blueBrush As New SolidBrush(Color.Navy)
@@ -297,7 +297,7 @@ Public Class TPS_Component_Edit
             StandardRightClickMenu(e.Location)
         Else
             'Reverse math to find out WHICH of the blue balls you are trying to select
-            Dim leftmostBalltheta, thisBallTheta, Theta, dSweep As Single
+            Dim closestBallDistance, thisBallTheta, Theta, dSweep As Single
             Theta = 180 / 3.14 * Math.Atan((e.Y - PictureBox1.Height / 2) / (e.X + 0.000001))
             moveBlueBall = -1
 
@@ -339,11 +339,11 @@ Public Class TPS_Component_Edit
             Dim I_ball_closestSoFar As Integer = 0
             ' Otherwise the press starts a new sweep anchored at the nearest boundary; that angle
             ' becomes Theta0, the fixed end of the gray band.
-            leftmostBalltheta = Math.Abs(cAngles(I_ball_closestSoFar) - Theta)
+            closestBallDistance = Math.Abs(cAngles(I_ball_closestSoFar) - Theta)
             For Icounter = 1 To cAngles.Count - 1
                 dSweep = Math.Abs(cAngles(Icounter) - Theta)
-                If dSweep < leftmostBalltheta Then
-                    leftmostBalltheta = dSweep
+                If dSweep < closestBallDistance Then
+                    closestBallDistance = dSweep
                     I_ball_closestSoFar = Icounter
                 End If
             Next Icounter
