@@ -221,15 +221,15 @@ Public Class genPRVpaint
     Public Sub ConsistencyCheck()
         Dim p, s, t As Integer 'index numbers for paths and segments
         Dim message As String
-        Dim terminalPathID As Integer
+        Dim departurePathID As Integer
         Dim foundProblem As Boolean
 
         'Check 1: If a path is a template then there is another path (not itself) that exists in the model 
         'from which it departs.  That other path must be identified in departurePath.
         For p = 1 To nPath
             If Paths(p).IsATemplate Then
-                terminalPathID = GetPathWithName(Paths(p).departurePath)
-                If terminalPathID = 0 Then
+                departurePathID = GetPathWithName(Paths(p).departurePath)
+                If departurePathID = 0 Then
                     message = ""
                     message = message & "Path " & Paths(p).Name
                     message = message & " is a template but the path (named " & Paths(p).departurePath & ")" & vbLf
@@ -877,18 +877,18 @@ Public Class genPRVpaint
                 Dim thisSeg As Segment = Paths(curPath).Segments(curSeg)
                 thisSeg.reversePath = Paths(a).Name
                 thisSeg.reverseSeg = b
-                Dim r2 As String
-                r2 = Paths(curPath).Name
+                Dim pathName As String
+                pathName = Paths(curPath).Name
                 ' Only path names are compared, so picking any segment on the same path clears the
                 ' reverse entry.
                 If Not thisSeg.reversePath = Paths(curPath).Name Then
-                    MsgBox("Path " & r2 & " segment " & curSeg & " now has reverse path " & _
+                    MsgBox("Path " & pathName & " segment " & curSeg & " now has reverse path " & _
                                thisSeg.reversePath & " segment " & thisSeg.reverseSeg)
                 Else
-                    MsgBox("Choosing Path " & r2 & " segment " & curSeg & " as its own reverse path clears the reverse entry.")
+                    MsgBox("Choosing Path " & pathName & " segment " & curSeg & " as its own reverse path clears the reverse entry.")
                     thisSeg.reversePath = ""
                     If Not Paths(curPath).Segments(curSeg).direction = 0 Then
-                        MsgBox("Since path " & r2 & " is not bi-directional, you will need to " & _
+                        MsgBox("Since path " & pathName & " is not bi-directional, you will need to " & _
                                "specify a reverse path option eventually.")
                     End If
                 End If
@@ -1433,14 +1433,14 @@ Public Class genPRVpaint
                     MsgBox("You have modified the fraction open value for this template's termination point.  Only changes in departure pressure are recognized.")
                     .Segments(.nSeg).fB = OldPath.Segments(OldPath.nSeg).fB
                 End If
-                Dim intpath As Integer
-                intpath = GetPathWithName(.departurePath)
+                Dim pathIndex As Integer
+                pathIndex = GetPathWithName(.departurePath)
                 ' A template's end fractions are recomputed from the departure and terminal
                 ' segments at the edited end pressures. Only pressure edits at the ends take
                 ' effect.
-                .Segments(1).fA = Paths(intpath).Segments(.departureSegment).f_of_p(.Segments(1).pA)
-                intpath = GetPathWithName(.preferredTerminalPath)
-                .Segments(.nSeg).fB = Paths(intpath).Segments(.preferredTerminalSegment).f_of_p(.Segments(.nSeg).pB)
+                .Segments(1).fA = Paths(pathIndex).Segments(.departureSegment).f_of_p(.Segments(1).pA)
+                pathIndex = GetPathWithName(.preferredTerminalPath)
+                .Segments(.nSeg).fB = Paths(pathIndex).Segments(.preferredTerminalSegment).f_of_p(.Segments(.nSeg).pB)
                 Call PutPathInTable(CInt(pathid))
             End If
         End With
