@@ -72,11 +72,11 @@ Public Class BELVANEX_Advisor
         With myTopics.Last
             'Create two topics that both depend on the TPS info. We handle this distinction in the 
             'editing tool selection topic
-            Dim FourLayer As BELVANEX_Advisor_Topic = .AddSubTopic("Setting up a Generalized TPS Model", PowerPointHome, "DefaultMessage")
-            Dim SixLayer As BELVANEX_Advisor_Topic = .AddSubTopic("Choosing a Basic TPS Model", PowerPointHome, "DefaultMessage")
+            Dim GeneralizedTPS As BELVANEX_Advisor_Topic = .AddSubTopic("Setting up a Generalized TPS Model", PowerPointHome, "DefaultMessage")
+            Dim BasicTPS As BELVANEX_Advisor_Topic = .AddSubTopic("Choosing a Basic TPS Model", PowerPointHome, "DefaultMessage")
 
             'Te generalized and simplified are the same, but can highlight different user's manual sections
-            With FourLayer
+            With GeneralizedTPS
                 .AddSubTopic("Adding and specifying layers", PowerPointHome, "GeneralTPSEditing_Main")
                 .AddSubTopic("Specifics of a layer", PowerPointHome, "GeneralTPSEditing_Component")
                 .AddSubTopic("Specifying conductivity", PowerPointHome, "GeneralTPSEditing_RawMat")
@@ -88,7 +88,7 @@ Public Class BELVANEX_Advisor
                 .SubTopics(2).AddUserManualLink("Heat Transfer Assumptions", TOC)
             End With
 
-            With SixLayer
+            With BasicTPS
                 .AddSubTopic("Six Basic Configurations", PowerPointHome, "LegacyTPSEditing")
                 .SubTopics(0).AddUserManualLink("Basic or Advanced TPS Model?", TOC)
                 .SubTopics(0).AddUserManualLink("BELVANEX's Basic TPS Model", TOC)

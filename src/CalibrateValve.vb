@@ -129,10 +129,10 @@ Public Class CalibrateValve
         End If
 
         ' The first line of Calibration.dat is taken as the model flow for this row.
-        Dim Alpha_run As Single = LineInput(unitid)
+        Dim ModelFlow As Single = LineInput(unitid)
         GlobalErrors.Close_File_WithUnitID(unitid)
 
-        Grid1.Item(3, row - 1).Value = Alpha_run
+        Grid1.Item(3, row - 1).Value = ModelFlow
 
         With Grid1
             ' AxCd = experimental flow / model flow / fraction open. Example: 50 / 200 / 0.5 = 0.5

@@ -119,12 +119,12 @@ _Exit_SetUpGrid:
     End Sub
 
     Private Sub Edit()
-        Dim LAddy As LadingData
+        Dim SelectedLading As LadingData
 
         If ListBox1.SelectedItem Is Nothing Then Exit Sub
-        LAddy = GetLadingNamed(ListBox1.SelectedItem)
+        SelectedLading = GetLadingNamed(ListBox1.SelectedItem)
         ' Default ladings still open the editor after this warning.
-        If LAddy.IsADefault = True Then
+        If SelectedLading.IsADefault = True Then
             MsgBox("This is a default lading.  It can be viewed, but changes that you make will not be saved.")
         End If
 

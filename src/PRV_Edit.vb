@@ -194,9 +194,9 @@ Public Class PRV_Edit
     End Sub
 
     Private Sub buttonEditGenPRV_Click(sender As Object, e As EventArgs) Handles buttonEditGenPRV.Click
-        Dim path As New genPRVpaint
-        path.ReceivePaths(MyPRV)
-        path.ShowDialog()
+        Dim pathPainter As New genPRVpaint
+        pathPainter.ReceivePaths(MyPRV)
+        pathPainter.ShowDialog()
     End Sub
 
     Private Sub BELVANEX_Advisor_Click(sender As Object, e As EventArgs) Handles BELVANEX_Advisor.Click

@@ -328,11 +328,11 @@ Public Class Reporter
         ' The "at burst" values are the last row read from BELVANEX.plt. This needs at least one
         ' point per curve.
         If TankSurvivalResult IsNot Nothing AndAlso TankSurvivalResult.Contains("burst") Then
-            Dim BTemp As String = LadingTemperature.Points(LadingTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
-            Dim ITemp As String = MaxTankWallTemperature.Points(MaxTankWallTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
+            Dim LadingTempAtBurst As String = LadingTemperature.Points(LadingTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
+            Dim WallTempAtBurst As String = MaxTankWallTemperature.Points(MaxTankWallTemperature.Points.Count - 1).coord(1) & " deg-F (at burst)"
             Dim IPressure As String = PressureInsideTank.Points(PressureInsideTank.Points.Count - 1).coord(1) & " psi (at burst)"
-            AddStringPair(AdminData, "Lading Temp.", BTemp)
-            AddStringPair(AdminData, "Max. Wall Temp.", ITemp)
+            AddStringPair(AdminData, "Lading Temp.", LadingTempAtBurst)
+            AddStringPair(AdminData, "Max. Wall Temp.", WallTempAtBurst)
             AddStringPair(AdminData, "Internal Pressure", IPressure)
         End If
 
@@ -346,9 +346,9 @@ Public Class Reporter
         AddStringTrio(ModelingDecisions, "Strength", SplitList(1), "")
 
 
-        Dim pltext As String = "Advanced Model"
-        If myPRV Is Nothing Then pltext = "Basic Model"
-        AddStringPair(ModelingDecisions, "Pressure Relief Device", pltext)
+        Dim prdText As String = "Advanced Model"
+        If myPRV Is Nothing Then prdText = "Basic Model"
+        AddStringPair(ModelingDecisions, "Pressure Relief Device", prdText)
         Dim tpsText As String = "Basic Model"
         If Inputs.UseTPS Then tpsText = "Advanced Model"
         AddStringPair(ModelingDecisions, "TPS", tpsText)

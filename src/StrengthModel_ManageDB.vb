@@ -162,11 +162,11 @@ Finish:
     End Sub
 
     Private Sub BELVANEX_Advisor_Click(sender As Object, e As EventArgs) Handles BELVANEX_Advisor.Click
-        Dim MyTest As BELVANEX_Advisor
+        Dim AdvisorForm As BELVANEX_Advisor
 
-        MyTest = New BELVANEX_Advisor
-        MyTest.currentTopic = "StrengthResourceManager"
-        MyTest.ShowDialog()
+        AdvisorForm = New BELVANEX_Advisor
+        AdvisorForm.currentTopic = "StrengthResourceManager"
+        AdvisorForm.ShowDialog()
 
     End Sub
 End Class
