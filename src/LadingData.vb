@@ -367,9 +367,7 @@ Public Class LadingData
             Next
             'Make each species MakeComputationalInputFile
             For i = 1 To nSpecies
-                Dim dummy As Double
-                dummy = Double.PositiveInfinity
-                Dim S As New SpeciesData
+                Dim S As SpeciesData
                 S = GetSpeciesNamed(Species_Name(i))
                 S.MakeComputationalInputFile()
             Next

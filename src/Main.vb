@@ -648,7 +648,6 @@ Start:
         msg = msg & " *** " & vbLf
         msg = msg & " *** " & vbLf
 
-        NewLading = New LadingData
         NewLading = GetLadingNamed(CurrentInputs.LadingName)
 
 
@@ -1045,7 +1044,6 @@ Start:
 
         GlobalErrors.IOT(2, unit, ("$IMPORT_Lading"))
         Dim TheLading As LadingData
-        TheLading = New LadingData
         TheLading = GetLadingNamed(RunDatabase(CurrentDBID).LadingName)
         TheLading.IO_to_TS_CommandDriven(2, unit)
 
@@ -1091,7 +1089,6 @@ Start:
         Dim InsName As String
         Dim NewInsulation As InsulationClass
         InsName = RunDatabase(CurrentDBID).InsulationName
-        NewInsulation = New InsulationClass
         NewInsulation = InsulationWithName(InsName)
         NewInsulation.Insulation_IO(2, unit)
 

@@ -83,7 +83,6 @@ Public Class PropVsTempClass
             General.GlobalErrors.IOT(ioval, ts, S)
         Else
             'graphical format does not allow NOT version ident lines
-            S = General.Version
             ' When writing, the tag line written is "$CommandDrivenProperty".
             S = "$CommandDrivenProperty"
             General.GlobalErrors.IOT(ioval, ts, S)

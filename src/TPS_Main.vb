@@ -828,7 +828,7 @@ Public Class TPS_Main
         ' The list position is kept so the row in the same place, or the new last row, is selected
         ' afterwards. Cur_TPS, the array index, is what gets removed; under a filter the two
         ' numbers can differ.
-        Dim itemIndex As Single = TPS_List.SelectedIndex
+        Dim itemIndex As Integer = TPS_List.SelectedIndex
 
         Dim tpsIndex As Integer
 
@@ -841,10 +841,10 @@ Public Class TPS_Main
         ReDim Preserve TPS(NumTPS)
 
         Refresh_TPS()
-        If itemIndex > TPS_List.Items.Count - 1 Then itemIndex = CSng(TPS_List.Items.Count - 1)
+        If itemIndex > TPS_List.Items.Count - 1 Then itemIndex = TPS_List.Items.Count - 1
 
         ' When the list is empty this is -1, which clears the selection.
-        TPS_List.SelectedIndex = CInt(itemIndex)
+        TPS_List.SelectedIndex = itemIndex
 
         If TPS_List.SelectedIndex < 0 Then
             TPS_Delete.Enabled = False

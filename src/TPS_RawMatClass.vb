@@ -85,7 +85,6 @@ Public Class TPS_RawMatClass
         ReDim Preserve k_vs_T(num)
         k_vs_T(num) = New PropVsTempClass
         With k_vs_T(num)
-            .Units = "BTU/"
             .name = "Thermal Conductivity"
             .Symbol = "k"
             .Units = "BTU/hr-ft-F"

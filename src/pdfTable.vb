@@ -33,7 +33,6 @@ StartLocation = CInt(_y0)
 ' With the default layout this is 552 - 50 = 502.
 tableWidth = _page.RightEnd - _page.LeftIndented
         y0 = _y0
-    numColumns = numColumns
     columnWidth = New List(Of Integer)
     For i = 1 To numColumns
         ' The Double quotient is rounded into an Integer, so the widths need not add up to
