@@ -125,21 +125,18 @@ Public Class BELVANEX_Advisor
         'For a given string instr, returns a list of elements that include at least the open bracket
         'If the user's manual has a subsubsection that spans multiple lines, this algorithm will find it
         'This being said, it's brittle -- weird text will likely cause a crash/incorrect behavior.
-        Dim bracketed As Boolean
         Dim depth As Integer
         Dim results As New List(Of String)
         Dim thischar As String
         For i = 0 To Len(instr) - 1
             thischar = instr.substring(i, 1)
             If thischar = "{" Then
-                bracketed = True
                 depth += 1
             End If
             If thischar = "}" Then
                 depth = Math.Max(depth - 1, 0)
-                bracketed = (depth > 0)
             End If
-            If bracketed Then
+            If depth > 0 Then
                 If thischar = "{" Then
                     If depth = 1 Then results.Add("")
                 ElseIf thischar = "}" Then
