@@ -43,12 +43,12 @@ Public Class pdfDecor
             ' The top rule sits 3 units below the header baseline and the bottom rule 10 units
             ' above the footer baseline. The Integer variable rounds the y value.
             Dim myY As Integer = yTop - 3.0
-            fullObjectForPDF += " q " & lineSpec & " " & pdfNum(x0) & " " & pdfNum(myY) & " m " & pdfNum(x1) & " " & pdfNum(myY) & " l S Q " & endLine
+            fullObjectForPDF += " q " & lineSpec & " " & pdfNum(x0) & " " & myY & " m " & pdfNum(x1) & " " & myY & " l S Q " & endLine
         End If
 
         If whichToDo = "both" Or whichToDo = "bottom" Then
             Dim myY As Integer = yBottom + 10.0
-            fullObjectForPDF += " q " & lineSpec & " " & pdfNum(x0) & " " & pdfNum(myY) & " m " & pdfNum(x1) & " " & pdfNum(myY) & " l S Q " & endLine
+            fullObjectForPDF += " q " & lineSpec & " " & pdfNum(x0) & " " & myY & " m " & pdfNum(x1) & " " & myY & " l S Q " & endLine
         End If
 
     End Sub
