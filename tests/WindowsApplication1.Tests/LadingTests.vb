@@ -12,6 +12,23 @@ Public Class LadingTests
         Return f.ListBox1.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()
     End Function
 
+    ''' <summary>Opens the table editor on a property, as the lading editor's Edit Table buttons do.</summary>
+    Private Function OpenTableEditor(prop As PropVsTempClass) As ProductProperties_ThermalAdvanced
+        Dim t As New ProductProperties_ThermalAdvanced
+        t.ReceiveProp(prop)
+        Raise(t, "ProductProperties_ThermalAdvanced_Load")
+        Return t
+    End Function
+
+    ''' <summary>Selects exactly these {column, row} cells of the table editor's grid.</summary>
+    Private Sub SelectCells(t As ProductProperties_ThermalAdvanced, ParamArray cells As Integer()())
+        t.Grid1.ClearSelection()
+        For Each cell In cells
+            t.Grid1(cell(0), cell(1)).Selected = True
+        Next
+        Raise(t, "Grid1_SelectionChanged")
+    End Sub
+
     <Fact>
     Public Sub LadingsListShowsDatabaseAndNewAddsNumberedLading()
         OpenShippedDatabase()
@@ -145,16 +162,12 @@ Public Class LadingTests
     Public Sub TableEditorOkStoresGridAndCancelLeavesTable()
         OpenShippedDatabase()
         Dim prop = Lading(1).GetLoCProperty(1)
-        Dim t As New ProductProperties_ThermalAdvanced
-        t.ReceiveProp(prop)
-        Raise(t, "ProductProperties_ThermalAdvanced_Load")
+        Dim t = OpenTableEditor(prop)
         t.Grid1(1, 0).Value = "0.9"
         Raise(t, "Command2_Click")
         Assert.NotEqual(0.9!, CSng(prop.GetVal(1)))
 
-        t = New ProductProperties_ThermalAdvanced
-        t.ReceiveProp(prop)
-        Raise(t, "ProductProperties_ThermalAdvanced_Load")
+        t = OpenTableEditor(prop)
         t.Grid1(1, 0).Value = "0.9"
         t.Grid1(0, 7).Value = "300"
         t.Grid1(1, 7).Value = "1.1"
@@ -168,17 +181,10 @@ Public Class LadingTests
     Public Sub TableEditorCopyPasteAndUndo()
         OpenShippedDatabase()
         Dim prop = Lading(1).GetLoCProperty(1)
-        Dim t As New ProductProperties_ThermalAdvanced
-        t.ReceiveProp(prop)
-        Raise(t, "ProductProperties_ThermalAdvanced_Load")
-        t.Grid1.ClearSelection()
-        t.Grid1(0, 0).Selected = True
-        t.Grid1(1, 0).Selected = True
-        Raise(t, "Grid1_SelectionChanged")
+        Dim t = OpenTableEditor(prop)
+        SelectCells(t, {0, 0}, {1, 0})
         Raise(t, "CopyToolStripMenuItem_Click")
-        t.Grid1.ClearSelection()
-        t.Grid1(0, 10).Selected = True
-        Raise(t, "Grid1_SelectionChanged")
+        SelectCells(t, {0, 10})
         Raise(t, "PasteToolStripMenuItem_Click")
         Assert.Equal(CStr(prop.GetT(1)), CStr(t.Grid1(0, 10).Value))
         Assert.Equal(CStr(prop.GetVal(1)), CStr(t.Grid1(1, 10).Value))
@@ -191,26 +197,15 @@ Public Class LadingTests
     Public Sub TableEditorDeletesSecondColumnCellsAndCopiesUnevenSelections()
         OpenShippedDatabase()
         Dim prop = Lading(1).GetLoCProperty(1)
-        Dim t As New ProductProperties_ThermalAdvanced
-        t.ReceiveProp(prop)
-        Raise(t, "ProductProperties_ThermalAdvanced_Load")
-        t.Grid1.ClearSelection()
-        t.Grid1(1, 0).Selected = True
-        t.Grid1(1, 1).Selected = True
-        Raise(t, "Grid1_SelectionChanged")
+        Dim t = OpenTableEditor(prop)
+        SelectCells(t, {1, 0}, {1, 1})
         Raise(t, "DeleteToolStripMenuItem1_Click")
         Assert.Equal("", t.Grid1(1, 1).Value & "")
         Assert.Equal(CStr(prop.GetT(1)), CStr(t.Grid1(0, 0).Value))
 
-        t.Grid1.ClearSelection()
-        t.Grid1(0, 2).Selected = True
-        t.Grid1(0, 3).Selected = True
-        t.Grid1(1, 2).Selected = True
-        Raise(t, "Grid1_SelectionChanged")
+        SelectCells(t, {0, 2}, {0, 3}, {1, 2})
         Raise(t, "CopyToolStripMenuItem_Click")
-        t.Grid1.ClearSelection()
-        t.Grid1(0, 10).Selected = True
-        Raise(t, "Grid1_SelectionChanged")
+        SelectCells(t, {0, 10})
         Raise(t, "PasteToolStripMenuItem_Click")
         Assert.Equal(CStr(prop.GetT(4)), CStr(t.Grid1(0, 11).Value))
         Assert.Equal(CStr(prop.GetVal(3)), CStr(t.Grid1(1, 10).Value))
