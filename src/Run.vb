@@ -169,9 +169,8 @@ CurDir())
                 Exit Sub
             End If
 
-            ' From here on, any runtime error jumps to ErrorIOC. That path closes the file but
-            ' does not delete it, so whatever was written before the error stays on disk under the
-            ' name "input".
+            ' From here on, any runtime error jumps to ErrorIOC. That path closes and deletes the
+            ' partial file, as ClosefdFile does, so the caller does not run the engine on it.
             On Error GoTo ErrorIOC
 
             With CurrentInputs
@@ -845,9 +844,9 @@ ErrorHandler:
             MsgBox("Cannot open the computational module input file. There may be a file permissions problem.", MsgBoxStyle.OkOnly, "File Access Error")
             Exit Sub
 ErrorIOC:
-            ' The file is closed but left in place, holding whatever was written before the error.
             MsgBox("Error writing to computational module input file.", MsgBoxStyle.OkOnly, "File Access Error")
             Call GlobalErrors.Close_File_WithUnitID(fd)
+            Kill("input")
         End If
     End Sub
 End Module
