@@ -242,13 +242,20 @@ Public Class pdfWriter
         For i = 0 To sList.Count - 1
             sList(i).print(fileUnit)
         Next
-        s1 = ""
-        s1 = s1 & "trailer <</Size 7/Root 1 0 R>>" & nextLine
-        s1 = s1 & "startxref" & nextLine
-        s1 = s1 & "406" & nextLine
-        s1 = s1 & "%%EOF" & nextLine
-        GlobalErrors.IOT(2, fileUnit, s1)
         GlobalErrors.Close_File_WithUnitID(fileUnit)
+        ' The cross-reference table holds the byte offset of each object's "ID 0 obj" line, so the
+        ' file is read back one character per byte to find them, and the table is appended.
+        Dim latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
+        Dim written As String = System.IO.File.ReadAllText(fileName, latin1)
+        s1 = "xref" & nextLine & "0 " & currentID & nextLine & "0000000000 65535 f " & nextLine
+        For i = 1 To currentID - 1
+            s1 = s1 & Format(System.Text.RegularExpressions.Regex.Match(written, vbLf & i & " +0 obj").Index + 1, "0000000000") & " 00000 n " & nextLine
+        Next
+        s1 = s1 & "trailer <</Size " & currentID & "/Root 1 0 R>>" & nextLine
+        s1 = s1 & "startxref" & nextLine
+        s1 = s1 & written.Length & nextLine
+        s1 = s1 & "%%EOF" & nextLine
+        System.IO.File.AppendAllText(fileName, s1, latin1)
 
     End Sub
 

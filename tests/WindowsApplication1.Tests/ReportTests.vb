@@ -35,6 +35,15 @@ Public Class ReportTests
             Assert.Equal(s.Index + s.Length + CInt(s.Groups(1).Value), pdf.IndexOf(vbLf & "endstream", s.Index))
         Next
         Assert.Equal(3, Rx(pdf, "/Type /Font\s+/Subtype /Type1\s").Count)
+        ' startxref points at the xref table, whose entry k gives the byte offset of object k.
+        Dim xref = CInt(Rx(pdf, "startxref\s+(\d+)")(0).Groups(1).Value)
+        Assert.StartsWith("xref", pdf.Substring(xref))
+        Dim offsets = Rx(pdf.Substring(xref), "(\d{10}) 00000 n").Select(Function(e) CInt(e.Groups(1).Value)).ToList()
+        Assert.Equal(objects.Count, offsets.Count)
+        For Each o In objects
+            Assert.Matches("^" & o & " +0 obj", pdf.Substring(offsets(CInt(o) - 1), 20))
+        Next
+        Assert.Contains("/Size " & (objects.Count + 1) & "/", pdf)
         Return pdf
     End Function
 
