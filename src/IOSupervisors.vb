@@ -237,8 +237,8 @@ ErrHand:
     End Sub
 
     ''' <summary>
-    ''' Scans lines and builds one UserInput per $Analysis marker until $End. The count is not reset
-    ''' here, so new records are numbered after any already counted.
+    ''' Scans lines and builds one UserInput per $Analysis marker until $End. The list and its count
+    ''' start again from empty, so the records read are numbered from 1.
     ''' </summary>
     Sub ReadAllAnalyses(ByVal Unit As Integer, ByVal RegressionTest As Boolean)
         Dim line As String
@@ -249,8 +249,10 @@ ErrHand:
         On Error GoTo ErrHand
 
         If RegressionTest Then
+            NumRegression = 0
             ReDim Preserve RegressionDatabase(1)
         Else
+            NumDatabase = 0
             ReDim Preserve RunDatabase(1)
 
         End If

@@ -108,6 +108,8 @@ Public Class FileMenuTests
         Assert.Equal(ladings, NumLading)
         Assert.Equal(insulations, NumInsulation)
         Assert.False(GlobalErrors.HasError)
+        IO_UnifiedDatabaseFile(CurrentUnifiedDBFile, 1) ' read again with the counts still set
+        Assert.Equal(1, NumDatabase)
     End Sub
 
     ' Rule behind Save and the save prompt: writing an unchanged database gives back the text it
