@@ -475,7 +475,8 @@ Start:
         If Grid1.RowCount <= 1 Then Exit Sub
 
         CurrentDBID = Grid1.CurrentCellAddress.Y + 1
-        If CurrentDBID > NumDatabase Then Exit Sub
+        ' With no current cell (0) or on the empty last row there is no analysis to show.
+        If CurrentDBID < 1 Or CurrentDBID > NumDatabase Then Exit Sub
 
         Button2.Text = "Click here to run " & Grid1.Item(0, CurrentDBID - 1).Value & " and view it to the right."
         Button2.Visible = True
@@ -736,6 +737,11 @@ Start:
     ''' </summary>
     Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click
         'Give the user access to both printing the fluff and the results at the same time
+        ' The last selection may be the empty last row, or no row, which holds no analysis.
+        If CurrentDBID < 1 Or CurrentDBID > NumDatabase Then
+            MsgBox("Select an analysis first.")
+            Exit Sub
+        End If
         If PrintDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
 
         PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
@@ -957,6 +963,12 @@ Start:
         For i = 1 To Grid1.RowCount - 1
             Grid1.CurrentCell = Grid1.Item(0, i - 1)
             RunAndDisplayResults()
+            ' An analysis that did not run leaves no output to rename; it gets a line saying so
+            ' and the batch goes on.
+            If Not (My.Computer.FileSystem.FileExists("cpp_output.dat") And My.Computer.FileSystem.FileExists("cpp_report.dat")) Then
+                GlobalErrors.IOT(2, runUnit, CurrentInputs.Name & vbTab & vbTab & vbTab & vbTab & vbTab & "Did not run")
+                Continue For
+            End If
             'Rename cpp_output.dat and cpp_report.dat
             CleanFile("RunAll_" & CurrentInputs.Name & "_cpp_output.dat")
             ' RenameFile throws when the target exists, so any earlier copy is deleted first.
@@ -997,6 +1009,11 @@ Start:
     ''' </summary>
     Private Sub ExtractAnalysisToFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExtractAnalysisToFileToolStripMenuItem.Click
         'Get SaveFileDialog to give suggested filename; finally, write to AFT (All-in-One file)
+        ' The last selection may be the empty last row, or no row, which holds no analysis.
+        If CurrentDBID < 1 Or CurrentDBID > NumDatabase Then
+            MsgBox("Select an analysis first.")
+            Exit Sub
+        End If
 
         Dim FileName As String
         FileName = ""

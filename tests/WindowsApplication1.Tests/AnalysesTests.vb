@@ -244,6 +244,8 @@ Public Class AnalysesTests
     <Fact>
     Public Sub TheTrailingEmptyRowAndAnEmptyListHoldNoAnalysis()
         Dim m As Main = ListShown()
+        m.Grid1.CurrentCell = Nothing
+        Raise(m, "Grid1_KeyUp", New System.Windows.Forms.KeyEventArgs(System.Windows.Forms.Keys.Down))
         m.Grid1.CurrentCell = m.Grid1.Item(0, 1)
         Raise(m, "Grid1_KeyUp", New System.Windows.Forms.KeyEventArgs(System.Windows.Forms.Keys.Down))
         Raise(m, "Command7_Click")

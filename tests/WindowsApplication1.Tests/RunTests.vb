@@ -195,6 +195,20 @@ Public Class RunTests
     End Sub
 
     <Fact>
+    Public Sub RunAllLogsAnalysesThatDidNotRunAndGoesOn()
+        OpenShippedDatabase()
+        InsertNewEntry()
+        CopyUserInput(RunDatabase(2), RunDatabase(1))
+        Dim m = MainWindow()
+        DisplayRunDatabase(m.Grid1)
+        BELVANEX_cpp_exe = "/bin/false" ' an engine that writes nothing
+        Raise(m, "RunAllAnalysesToolStripMenuItem_Click")
+        Dim log = System.IO.File.ReadAllLines("AllAnalysesRun.txt")
+        Assert.Equal(5, log.Length)
+        Assert.All(log.Skip(3), Sub(l) Assert.EndsWith(vbTab & "Did not run", l))
+    End Sub
+
+    <Fact>
     Public Sub CleanRunDirectoryRemovesOnlyTheRunFilesItNames()
         OpenShippedDatabase()
         Dim m = MainWindow()
