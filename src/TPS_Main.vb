@@ -528,8 +528,9 @@ Public Class TPS_Main
 
         Cur_TPSComp = GetLayerFromGraphic(r)
         ' No menu appears unless the click is on a layer. Cur_TPSComp keeps that layer for the
-        ' delete branch of the menu handler.
-        If Cur_TPSComp = 0 Then Exit Sub
+        ' delete branch of the menu handler. Every menu item works on Components, which only a
+        ' LIST setup fills, so a LIBRARY setup gets no menu.
+        If Cur_TPSComp = 0 OrElse TPS(Cur_TPS).LIBRARY_or_LIST = "LIBRARY" Then Exit Sub
 
         Dim componentName As String = TPS(Cur_TPS).Components(Cur_TPSComp - 1).Name
 
@@ -612,6 +613,8 @@ Public Class TPS_Main
 
         Dim customColors() As Integer
         Dim i As Integer
+        ' The colour belongs to the selected material, so nothing is done until one is selected.
+        If Cur_Raw < 1 Then Exit Sub
         ' Slots 0 to 14 take niceColors 1 to 15 as OLE colour values. ReDim Preserve on the last
         ' pass leaves the array 16 long, the number of custom colour slots the dialog shows.
         For i = 1 To niceColors.Length - 1
@@ -631,7 +634,6 @@ Public Class TPS_Main
         RGBbox.ForeColor = OutColor
 
 
-        ' Cur_Raw must index a material at this point; it is set from the material list selection.
         TPS_RawMat(Cur_Raw).Color = OutColor
 
     End Sub
@@ -792,8 +794,9 @@ Public Class TPS_Main
 
         Cur_TPS = GetTPSID(CStr(TPS_List.SelectedItem))
         Refresh_Comp()
-        TPS_Copy.Enabled = True
-        TPS_Delete.Enabled = True
+        ' A cleared selection (Cur_TPS 0) leaves nothing to copy or delete.
+        TPS_Copy.Enabled = Cur_TPS > 0
+        TPS_Delete.Enabled = Cur_TPS > 0
 
 
         DrawTPS()

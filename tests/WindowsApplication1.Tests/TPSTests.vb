@@ -197,6 +197,19 @@ Public Class TPSTests
         ClickPicture(f, 0.375!, System.Windows.Forms.MouseButtons.Right)
         LayerMenu(f, 2)
         Assert.Equal({"Unnamed", "middle", "Unnamed", "outer"}, TPS(1).Components.Select(Function(c) c.Name).ToArray())
+
+        ' A library setup's layers are names, not Components: a right click on one opens no menu.
+        NumTPS_Component = 1
+        ReDim TPS_Component(1)
+        TPS_Component(1) = New TPS_ComponentClass With {.Name = "Blanket"}
+        NumTPS = 2
+        ReDim Preserve TPS(2)
+        TPS(2) = New TPSClass With {.Name = "Legacy"}
+        TPS(2).AddComp("Blanket", 0)
+        Raise(f, "Refresh_TPS")
+        f.TPS_List.SelectedItem = "Legacy"
+        ClickPicture(f, 0.325!, System.Windows.Forms.MouseButtons.Right)
+        Assert.Equal(1, TPS(2).num)
     End Sub
 
     <Fact>
@@ -366,6 +379,8 @@ Public Class TPSTests
         Raise(f, "TPS_Delete_Click")
         Assert.Equal({"Shield_Copy"}, Items(f.TPS_List))
         Assert.Equal(1, NumTPS)
+        f.TPS_List.SelectedIndex = -1 ' as a list refresh does
+        Assert.False(f.TPS_Delete.Enabled Or f.TPS_Copy.Enabled)
     End Sub
 
     <Fact>
