@@ -408,10 +408,10 @@ out_error:
                                 ' their own range.
                                 GlobalErrors.IOT(2, unit, .Segments(1).pA_abs)
                                 GlobalErrors.IOT(2, unit, .PathDirection())
-                                ' The count written is bFan - aFan + 1, but the loop below writes
-                                ' that many pA/fA pairs plus one closing pB/fB pair. For segments
-                                ' 1 to 3 the count is 3 and 4 pressure-fraction pairs follow.
-                                GlobalErrors.IOT(2, unit, CStr(bFan(j) - aFan(j) + 1))
+                                ' The count is the number of pressure-fraction pairs that follow:
+                                ' one pA/fA pair per segment and one closing pB/fB pair. For
+                                ' segments 1 to 3 the count is 4.
+                                GlobalErrors.IOT(2, unit, CStr(bFan(j) - aFan(j) + 2))
 
                                 For k = aFan(j) To bFan(j)
                                     GlobalErrors.IOT(2, unit, .Segments(k).pA_abs)
@@ -423,12 +423,12 @@ out_error:
                                 GlobalErrors.IOT(2, unit, "Fan Name, Departure Pressure, Direction, Number of Segments, pressure-fractionOpen pairs")
                                 GlobalErrors.IOT(2, unit, "")
                             Next j
-                            ' One lock point block is written for each split fan, and both use the
-                            ' first lock point type.
+                            ' One lock point block is written for each split fan, each with its
+                            ' own lock point's type.
                             For j = 1 To 2
                                 GlobalErrors.IOT(2, unit, "$lock_point")
                                 GlobalErrors.IOT(2, unit, tempName(j))
-                                GlobalErrors.IOT(2, unit, .lockPointTypes(1))
+                                GlobalErrors.IOT(2, unit, .lockPointTypes(j))
                                 GlobalErrors.IOT(2, unit, "----------------------------")
                                 GlobalErrors.IOT(2, unit, "Fan Name, Type of lock point")
                             Next j

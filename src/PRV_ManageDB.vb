@@ -98,6 +98,8 @@ Public Class PRV_ManageDB
         Next
         NumPRVs = NumPRVs - 1
         ReDim Preserve PRVs(NumPRVs)
+        ' The refreshed list has no selected row, so no PRV is chosen until the user clicks one.
+        curPRV = 0
         UpdateList()
 
     End Sub

@@ -97,6 +97,8 @@ Finish:
         General.NumStrength -= 1
 
         ReDim Preserve General.Strength(General.NumStrength)
+        ' The refreshed list has no selected row, so no model is chosen until the user clicks one.
+        General.CurStrength = 0
 
         UpdateList()
 

@@ -489,11 +489,14 @@ Public Class genPRVpaint
                 If .reverseSeg = 0 Then
                     MsgBox("Path " & Paths(pathID).Name & " species a reverse path but not a segment on that reverse path.")
                 Else
+                    ' A reverse path that no longer exists gives ID 0; it is reported like a
+                    ' segment past its end, and nothing is drawn for it.
                     Dim reversePathID As Integer = GetPathWithName(.reversePath)
-                    If .reverseSeg > Paths(reversePathID).nSeg Then
+                    If reversePathID = 0 OrElse .reverseSeg > Paths(reversePathID).nSeg Then
                         MsgBox("Path " & Paths(pathID).Name & " species a reverse path but not an appropriate segment on that reverse path.")
+                    Else
+                        DrawSegment((Paths(reversePathID).Segments(.reverseSeg)), "ReverseSeg", Paths(reversePathID).IsATemplate)
                     End If
-                    DrawSegment((Paths(reversePathID).Segments(.reverseSeg)), "ReverseSeg", Paths(reversePathID).IsATemplate)
                 End If
             End If
         End With
@@ -768,6 +771,8 @@ Public Class genPRVpaint
 
         'Show main segment:
         curSeg = ListOfReverses.SelectedIndex + 1
+        ' A cleared list (index -1) or no current path leaves no segment to show.
+        If curSeg = 0 Or curPath = 0 Then Exit Sub
         curSeg = Math.Min(curSeg, Paths(curPath).nSeg)
         DrawSegment(Paths(curPath).Segments(curSeg), "SelectedSeg", Paths(curPath).IsATemplate)
 

@@ -95,6 +95,7 @@ Public Class PRDStrengthTests
         Raise(m, "DeleteButton_Click")
         Assert.Equal(2, NumPRVs)
         Assert.Equal({"Kept", "Kept"}, m.List1.Items.Cast(Of String)().ToArray())
+        Assert.Equal(0, CurPRV) ' a second Delete without a click removes nothing
         Raise(m, "Button1_Click") ' Cancel
         Assert.Equal(1, NumPRVs)
         Assert.Equal("Kept", PRVs(1).Name)
@@ -158,6 +159,8 @@ Public Class PRDStrengthTests
         ' Segment 2 of Down: decreasing pressure only becomes bi-directional.
         painter.ListOfReverses.SelectedIndex = 1
         PainterMenu(painter, 7)
+        painter.ListOfReverses.SelectedIndex = 0
+        painter.ListOfReverses.SelectedIndex = -1 ' as clearing the list does
 
         ' The template: lock its departure point (table row 0) on pressure.
         painter.ListOfPaths.SelectedIndex = 2
@@ -272,6 +275,7 @@ Public Class PRDStrengthTests
         Raise(m, "List1_Click")
         Raise(m, "DeleteButton_Click")
         Assert.Equal({"Kept", "Kept"}, m.List1.Items.Cast(Of String)().ToArray())
+        Assert.Equal(0, CurStrength) ' a second Delete without a click removes nothing
         Raise(m, "Button1_Click_1") ' Cancel
         Assert.Equal(1, NumStrength)
         Assert.Equal("Kept", Strength(1).Name)
@@ -466,9 +470,17 @@ Public Class PRDStrengthTests
         v.WriteCompFile(unit)
         v.Paths(3).intersectedPath = "Gone" ' the intersected path was deleted in the painter
         v.Paths(3).nLockPoint = 2 : v.Paths(3).lockPointSegment(1) = 1 : v.Paths(3).lockPointTypes(1) = "both"
+        v.Paths(3).lockPointTypes(2) = "pressure"
         v.WriteCompFile(unit)
         GlobalErrors.Close_File_WithUnitID(unit)
         Dim comp = Text("prv_comp")
+        ' Each template's count is the number of pressure-fraction pairs after it, and each split
+        ' fan has its own lock point's type.
+        For Each t As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(comp, "\$template\r\n[^\r]*\r\n[^\r]*\r\n[^\r]*\r\n(\d+)\r\n([^-]*)-")
+            Assert.Equal(2 * CInt(t.Groups(1).Value), t.Groups(2).Value.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Length)
+        Next
+        Assert.Contains("$lock_point" & vbCrLf & "Fan_T_1" & vbCrLf & "both", comp)
+        Assert.Contains("$lock_point" & vbCrLf & "Fan_T_2" & vbCrLf & "pressure", comp)
         Assert.Contains("$fan" & vbCrLf & "Fan_T" & vbCrLf & "None" & vbCrLf & "Up_2" & vbCrLf & "Down_1" & vbCrLf & "0" & vbCrLf & "-----", comp)
         Assert.Contains("$fan" & vbCrLf & "Fan_T_2" & vbCrLf & "None" & vbCrLf & "Up_2" & vbCrLf & "Down_1" & vbCrLf & "0" & vbCrLf & "-----", comp)
     End Sub
