@@ -247,9 +247,12 @@ Public Class pdfWriter
         ' file is read back one character per byte to find them, and the table is appended.
         Dim latin1 As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
         Dim written As String = System.IO.File.ReadAllText(fileName, latin1)
+        ' Objects are written in ID order, so each search starts at the previous object's line.
+        Dim offset As Integer = 0
         s1 = "xref" & nextLine & "0 " & currentID & nextLine & "0000000000 65535 f " & nextLine
         For i = 1 To currentID - 1
-            s1 = s1 & Format(System.Text.RegularExpressions.Regex.Match(written, vbLf & i & " +0 obj").Index + 1, "0000000000") & " 00000 n " & nextLine
+            offset = New System.Text.RegularExpressions.Regex(vbLf & i & " +0 obj").Match(written, offset).Index + 1
+            s1 = s1 & Format(offset, "0000000000") & " 00000 n " & nextLine
         Next
         s1 = s1 & "trailer <</Size " & currentID & "/Root 1 0 R>>" & nextLine
         s1 = s1 & "startxref" & nextLine
