@@ -15,6 +15,10 @@ Public Class genPRVenterTermPoint
         Next i
     End Sub
     Private Sub OK_Click(sender As Object, e As EventArgs) Handles OK.Click
+        If Not IsNumeric(terminalPressure.Text) Then
+            MsgBox("Enter the terminal pressure as a number, in psig.")
+            Exit Sub
+        End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
