@@ -59,9 +59,9 @@ Public Class TPS_Component_Edit
                    & ", which has not in the materials database.  You can add that material through this window, if you like.")
         End If
 
-        ' Drawing through CreateGraphics goes straight to the screen and is not repainted by the
-        ' control, so any repaint of the PictureBox wipes the figure until the next UpdateDisplay.
-        myGraphics = PictureBox1.CreateGraphics
+        ' Drawing goes into a bitmap that the PictureBox shows, so a repaint keeps the figure.
+        PictureBox1.Image = New Bitmap(PictureBox1.ClientSize.Width, PictureBox1.ClientSize.Height)
+        myGraphics = Graphics.FromImage(PictureBox1.Image)
         ' The physical frame is a 1 × 1 square mapped onto the 260 px PictureBox; the ring radius
         ' 0.4 is 104 px and a ball radius 0.03 is 7.8 px.
         xWidth = 1 : yHeight = 1 : xMin = 0 : yMin = 0
@@ -158,6 +158,7 @@ Public Class TPS_Component_Edit
         Next count
         bluePen.Dispose()
         blueBrush.Dispose()
+        PictureBox1.Invalidate()
     End Sub
 
     Private Sub DrawDoubleArcs(ByVal theta_begin As Single, ByVal theta_end As Single, ByVal theta_anchor As Single)
@@ -210,6 +211,7 @@ Public Class TPS_Component_Edit
                 myGraphics.DrawArc(thickPen, offsetThickRect2, theta_end, arcSweep)
             End If
             thickPen.Dispose()
+            PictureBox1.Invalidate()
 
         End With
 

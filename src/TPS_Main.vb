@@ -57,9 +57,9 @@ Public Class TPS_Main
         rightClickText(4) = "Delete this layer"
 
         drawBrush_Black = New SolidBrush(Color.Black)
-        ' The control does not keep anything drawn through this Graphics. Whatever repaints
-        ' PictureBox1 erases the picture until DrawTPS runs again.
-        myGraphics = PictureBox1.CreateGraphics()
+        ' This Graphics draws into a bitmap that PictureBox1 shows, so a repaint keeps the picture.
+        PictureBox1.Image = New Bitmap(PictureBox1.ClientSize.Width, PictureBox1.ClientSize.Height)
+        myGraphics = Graphics.FromImage(PictureBox1.Image)
         xWidth = 1
         yHeight = 1
         xMin = 0
@@ -267,6 +267,7 @@ Public Class TPS_Main
         MapPoint(x, y, gx, gy)
         myGraphics.FillEllipse(theBrush, gx, gy, scaleLength(CSng(radius * 2)), scaleLength(CSng(radius * 2)))
         myGraphics.DrawEllipse(thePen, gx, gy, scaleLength(CSng(radius * 2)), scaleLength(CSng(radius * 2)))
+        PictureBox1.Invalidate()
     End Sub
 
     Private Sub DrawComponent(layerID As Integer)
@@ -403,6 +404,7 @@ Public Class TPS_Main
         y = r
         MapPoint(x, y, gx, gy)
         myGraphics.DrawEllipse(cPen, gx, gy, scaleLength(r * 2), scaleLength(r * 2))
+        PictureBox1.Invalidate()
 
 
     End Sub

@@ -98,9 +98,10 @@ Public Class genPRVpaint
 
         ' This call is required by the designer.
         InitializeComponent()
-        ' All drawing goes straight to the control through this one Graphics. No Paint handler
-        ' exists in this class, so each view change calls UpdateDrawing explicitly.
-        myGraphics = PBox.CreateGraphics()
+        ' All drawing goes through this one Graphics into a bitmap that the control shows, so a
+        ' repaint keeps it. Each view change still calls UpdateDrawing explicitly.
+        PBox.Image = New Bitmap(PBox.ClientSize.Width, PBox.ClientSize.Height)
+        myGraphics = Graphics.FromImage(PBox.Image)
         myPen = New Pen(System.Drawing.Brushes.Black, 3)
         segPen = New Pen(System.Drawing.Brushes.Navy, 3)
         drawFont = New System.Drawing.Font("Arial", 12)
@@ -408,6 +409,7 @@ Public Class genPRVpaint
         Dim m As Integer
         ' Each call wipes earlier highlights, so callers draw selections after calling this.
         myGraphics.Clear(Color.LightGray)
+        PBox.Invalidate()
         If nPath = 0 Then Exit Sub
         get_pMin_pMax()
 
@@ -1706,6 +1708,7 @@ Public Class genPRVpaint
         regBox.Height = CInt(diam * 2)
         regBox.Location = pt
         myGraphics.FillEllipse(drawBrush_Red, regBox)
+        PBox.Invalidate()
     End Sub
     Private Sub DrawLine(ByVal pA, ByVal fA, ByVal pB, ByVal fB)
 
@@ -1716,6 +1719,7 @@ Public Class genPRVpaint
         MapPoint(pB, fB, x2, y2)
         ' Uses whatever myPen the caller set last.
         myGraphics.DrawLine(myPen, x1, y1, x2, y2)
+        PBox.Invalidate()
 
     End Sub
     Private Sub DrawArrow(ByVal pA, ByVal fA, ByVal pB, ByVal fB, ByVal dir)

@@ -150,6 +150,8 @@ Public Class PRDStrengthTests
         Dim painter As New genPRVpaint
         painter.ReceivePaths(v)
         Raise(painter, "genPRVpaint_Load")
+        ' A repaint keeps the plot drawn at load, on its light gray ground.
+        Assert.Equal(System.Drawing.Color.LightGray.ToArgb(), Repainted(painter.PBox).GetPixel(2, 2).ToArgb())
 
         ' Path "Down", its only segment: insert a point at 160 psig by right click.
         painter.ListOfPaths.SelectedIndex = 1

@@ -177,6 +177,8 @@ Public Class TPSTests
         ClickPicture(f, 0.9!)
         Assert.Equal(1, TPS(1).Components.Count)
         Assert.Equal("Foam", TPS(1).Components(0).TPS_RawMat_Name)
+        ' A repaint keeps the new layer's ring.
+        Assert.NotEqual(System.Drawing.Color.White.ToArgb(), Repainted(f.PictureBox1).GetPixel(CInt(f.PictureBox1.Width * 0.325!), f.PictureBox1.Height \ 2).ToArgb())
     End Sub
 
     <Fact>
@@ -253,6 +255,9 @@ Public Class TPSTests
         e.Receive(comp)
         Raise(e, "TPS_Component_Edit_Load")
         Assert.Equal("Steel", CStr(e.List_AvailableMats.SelectedItem))
+        ' A repaint keeps the coverage ring.
+        Dim shown = Repainted(e.PictureBox1)
+        Assert.Contains(Enumerable.Range(0, shown.Width), Function(x) shown.GetPixel(x, shown.Height \ 2).ToArgb() <> System.Drawing.Color.White.ToArgb())
         e.Text_Name.Text = "Jacket"
         e.Text_Eps_Inner.Text = "0.5"
         e.Text_Eps_Exterior.Text = "0.6"

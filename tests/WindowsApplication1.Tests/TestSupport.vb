@@ -30,6 +30,13 @@ Public Module TestSupport
         m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, New Object() {target, If(e, EventArgs.Empty)}))
     End Sub
 
+    ''' <summary>What a repaint of the control shows, as after the window was covered or minimized.</summary>
+    Public Function Repainted(c As System.Windows.Forms.Control) As System.Drawing.Bitmap
+        Dim shown As New System.Drawing.Bitmap(c.Width, c.Height)
+        c.DrawToBitmap(shown, New System.Drawing.Rectangle(0, 0, c.Width, c.Height))
+        Return shown
+    End Function
+
     ''' <summary>Reads the shipped default database, as File > Open does.</summary>
     Public Sub OpenShippedDatabase()
         StartBehindLicenceCheck()
