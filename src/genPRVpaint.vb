@@ -1725,7 +1725,7 @@ Public Class genPRVpaint
     Private Sub DrawArrow(ByVal pA, ByVal fA, ByVal pB, ByVal fB, ByVal dir)
         'Draw the arrow first:
         Dim arrowHeadhalfwidth As Single
-        Dim arrowhead(4) As Point
+        Dim arrowhead(3) As Point
 
         DrawLine(pA, fA, pB, fB)
 
@@ -1750,7 +1750,7 @@ Public Class genPRVpaint
             arrowhead(3).X = x2 - arrowHeadhalfwidth / 2
             arrowhead(3).Y = y2
         End If
-        arrowhead(4) = arrowhead(1)
+        arrowhead(0) = arrowhead(1)
 
         myGraphics.FillPolygon(drawBrush_Black, arrowhead)
     End Sub
