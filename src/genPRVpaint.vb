@@ -838,6 +838,10 @@ Public Class genPRVpaint
                 frm.ShowDialog()
                 If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                     pterm = CSng(frm.terminalPressure.Text)
+                Else
+                    ' Cancel sets no terminal pressure; the terminal segment is picked again.
+                    UpdateDrawing()
+                    Exit Sub
                 End If
                 fterm = Paths(a).Segments(b).f_of_p(pterm)
 
